@@ -1,0 +1,70 @@
+''' <summary>Jobs 1 to 3: the main window replays a log into its dashboard.</summary>
+Public Class ReplayTests
+
+    <Fact>
+    Public Sub PlayDecodesHighAndMediumSpeedFramesAndListsNewIds()
+        OnUi(Sub()
+                 Dim main = Forms.frmAnalysis
+                 SetField(main, "fileName", NewLog("drive.csv",
+                     "1000,460,false,1,8,00,00,00,00,00,00,00,03",
+                     "50000,4C0,false,1,8,00,00,00,00,06,00,10,00",
+                     "100000,0B8,false,2,8,00,00,00,00,0C,80,09,00",
+                     "150000,490,false,2,8,00,00,00,00,00,12,C0,00",
+                     "200000,4D4,false,2,8,01,2C,00,00,00,00,4C,B3",
+                     "250000,4D2,false,2,8,00,00,05,03,15,09,07,00",
+                     "300000,777,false,2,8,01,02,03,04,05,06,07,08"))
+                 main.chkRealTime.Checked = True
+                 Dim watch = Stopwatch.StartNew()
+
+                 Raise(main, "picPlayButton_Click")
+
+                 Assert.True(watch.ElapsedMilliseconds >= 280, "Real Time paces the rows by their stamps")
+                 Assert.Equal(7, main.txtScroller.Lines.Count(Function(l) l <> ""))
+                 Assert.Equal("Sand", main.valDrivingMode.Text)
+                 Assert.Equal("2559 miles", main.valODOMiles.Text)
+                 Assert.Equal("3200", main.valRPM.Text)
+                 Assert.Equal("29", main.valMPH.Text)
+                 Assert.Equal("186.5", main.ValDistEmpty.Text)
+                 Assert.Equal(50, main.pbrFuelGauge.Value)
+                 Assert.Equal("21/03/05 09:07:00", main.valDateTime.Text)
+                 Assert.Equal("0000300000 777 0 2 8 01 02 03 04 05 06 07 08", main.txtUnexpectedDataChanges.Lines.Last(Function(l) l <> ""))
+                 Assert.DoesNotContain(main.txtUnexpectedDataChanges.Lines, Function(l) l.Contains(" 4D2 "))
+                 Raise(main, "picStopButton_Click")
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PauseStepMultiStepAndStopHoldAndMoveTheReplay()
+        Dim rows = Enumerable.Range(1, 1000).Select(Function(i) (i * 1000) & ",208,false,2,8,00,40,00,00,00,00,00,00").ToArray()
+        Dim seen As New List(Of Integer)
+        OnUi(Sub()
+                 Dim main = Forms.frmAnalysis
+                 SetField(main, "fileName", NewLog("long.csv", rows))
+                 main.chkRealTime.Checked = True
+                 Dim script As Action() = {
+                     Sub() Raise(main, "picPauseButton_Click"),
+                     Sub() Raise(main, "picForwardButton_Click"),
+                     Sub() Raise(main, "picForwardButton_Click"),
+                     Sub() Raise(main, "picForwardButton_DoubleClick"),
+                     Sub() Raise(main, "picStopButton_Click")}
+                 Dim stepNo = 0
+                 Using user As New Timer With {.Interval = 40}
+                     AddHandler user.Tick, Sub()
+                                               If stepNo > 0 AndAlso Not CBool(Field(main, "pauseMode")) Then Exit Sub
+                                               If stepNo >= script.Length Then Exit Sub
+                                               If stepNo > 0 Then seen.Add(GlobalVariables.myCAN_Counter)
+                                               script(stepNo)()
+                                               stepNo += 1
+                                           End Sub
+                     user.Start()
+                     Raise(main, "picPlayButton_Click")
+                 End Using
+             End Sub)
+
+        Assert.Equal(4, seen.Count)
+        Assert.Equal(seen(0) + 1, seen(1))
+        Assert.Equal(seen(1) + 1, seen(2))
+        Assert.Equal(seen(2) + 101, seen(3))
+        Assert.True(seen(3) < 1000, "Stop ends the replay before the end of the log")
+    End Sub
+End Class

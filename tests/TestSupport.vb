@@ -1,0 +1,73 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The forms' default instances and the shared arrays belong to one UI thread, so every test runs
+''' its body there, one at a time.
+''' </summary>
+Friend Module TestSupport
+    Private ReadOnly jobs As New BlockingCollection(Of Action)
+    Private ReadOnly uiThread As Thread = StartUiThread()
+
+    Private Function StartUiThread() As Thread
+        Dim t As New Thread(Sub()
+                                For Each job In jobs.GetConsumingEnumerable()
+                                    job()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>The program's default form instances, as its own code reaches them.</summary>
+    Public ReadOnly Property Forms As Global.Freelander2_CAN_Sniffer.My.MyProject.MyForms
+        Get
+            Return Global.Freelander2_CAN_Sniffer.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Sub OnUi(body As Action)
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Using done As New ManualResetEventSlim()
+            jobs.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = ExceptionDispatchInfo.Capture(ex)
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
+    ''' <summary>Raises a form's private event handler as the control's event would.</summary>
+    Public Sub Raise(form As Object, handler As String)
+        form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, EventArgs.Empty})
+    End Sub
+
+    Public Function Field(form As Object, name As String) As Object
+        Return form.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+    End Function
+
+    ''' <summary>Stands in for File &gt; Open or a form's "..." button: the dialog's answer.</summary>
+    Public Sub SetField(form As Object, name As String, value As Object)
+        form.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, value)
+    End Sub
+
+    ''' <summary>Writes a log with the sniffer's header line to a new folder and returns its path.</summary>
+    Public Function NewLog(fileName As String, ParamArray rows As String()) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "can-tests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim logPath = Path.Combine(folder, fileName)
+        File.WriteAllText(logPath, "Time Stamp,ID,Extended,Bus,LEN,D1,D2,D3,D4,D5,D6,D7,D8" & vbCrLf & String.Join(vbCrLf, rows) & vbCrLf)
+        Return logPath
+    End Function
+End Module
