@@ -131,6 +131,7 @@ Public Class frmCompare
                         For i = NextFreePosition + 1 To FoundAtPosition + 1 Step -1
                             array(i) = array(i - 1)
                         Next
+                        NextFreePosition = NextFreePosition + 1
                         If FoundAtPosition = -1 Then FoundAtPosition = 0
                         ' "1001" marks a fresh record, so UpdateValue takes each first data byte
                         ' as it is. The ID is replaced by myID when field 1 is written below.
