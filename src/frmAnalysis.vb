@@ -68,7 +68,7 @@ Public Class frmAnalysis
             txtScroller.Clear()
 
             'START TIME STAMP
-            If sw.IsRunning Then sw.Restart() Else sw.Start()
+            sw.Restart()
             ' The restart makes elapsed time count from this run only.
             Dim LastMessageTimeStamp As Integer = 0
             Dim CurrentMessageTimeStamp As Integer = 0

@@ -1,5 +1,28 @@
-''' <summary>Jobs 1 to 3: the main window replays a log into its dashboard.</summary>
+''' <summary>Jobs 1 to 3: the main window opens a log and replays it into its dashboard.</summary>
 Public Class ReplayTests
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub FileOpenPutsTheChosenPathInTheTitleAndCancelClearsIt(choose As Boolean)
+        Dim log = NewLog("open.csv", "1000,460,false,1,8,00,00,00,00,00,00,00,03")
+        OnUi(Sub()
+                 Dim main = Forms.frmAnalysis
+                 Using user As New Timer With {.Interval = 200}
+                     AddHandler user.Tick, Sub()
+                                               Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Open File Dialog")
+                                               If dialog Is Nothing Then Exit Sub
+                                               user.Stop()
+                                               If choose Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = log
+                                               dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = If(choose, "Open", "Cancel")).PerformClick()
+                                           End Sub
+                     user.Start()
+                     Raise(main, "OpenToolStripMenuItem_Click")
+                 End Using
+                 Assert.Equal(If(choose, log, ""), main.Text)
+                 Assert.Equal(If(choose, log, ""), Field(main, "fileName"))
+             End Sub)
+    End Sub
 
     <Fact>
     Public Sub PlayDecodesHighAndMediumSpeedFramesAndListsNewIds()
@@ -14,11 +37,14 @@ Public Class ReplayTests
                      "250000,4D2,false,2,8,00,00,05,03,15,09,07,00",
                      "300000,777,false,2,8,01,02,03,04,05,06,07,08"))
                  main.chkRealTime.Checked = True
+                 Raise(main, "picPlayButton_Click")
+                 Raise(main, "picStopButton_Click")
                  Dim watch = Stopwatch.StartNew()
 
                  Raise(main, "picPlayButton_Click")
+                 Raise(main, "picStopButton_Click")
 
-                 Assert.True(watch.ElapsedMilliseconds >= 280, "Real Time paces the rows by their stamps")
+                 Assert.True(watch.ElapsedMilliseconds >= 280, "Real Time paces the rows by their stamps, the second replay too")
                  Assert.Equal(7, main.txtScroller.Lines.Count(Function(l) l <> ""))
                  Assert.Equal("Sand", main.valDrivingMode.Text)
                  Assert.Equal("2559 miles", main.valODOMiles.Text)
@@ -29,7 +55,6 @@ Public Class ReplayTests
                  Assert.Equal("21/03/05 09:07:00", main.valDateTime.Text)
                  Assert.Equal("0000300000 777 0 2 8 01 02 03 04 05 06 07 08", main.txtUnexpectedDataChanges.Lines.Last(Function(l) l <> ""))
                  Assert.DoesNotContain(main.txtUnexpectedDataChanges.Lines, Function(l) l.Contains(" 4D2 "))
-                 Raise(main, "picStopButton_Click")
              End Sub)
     End Sub
 
