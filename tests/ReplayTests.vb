@@ -37,6 +37,7 @@ Public Class ReplayTests
                      "250000,4D2,false,2,8,00,00,05,03,15,09,07,00",
                      "300000,777,false,2,8,01,02,03,04,05,06,07,08"))
                  main.chkRealTime.Checked = True
+                 main.txtUnexpectedDataChanges.Clear()
                  Raise(main, "picPlayButton_Click")
                  Raise(main, "picStopButton_Click")
                  Dim watch = Stopwatch.StartNew()
@@ -53,8 +54,8 @@ Public Class ReplayTests
                  Assert.Equal("186.5", main.ValDistEmpty.Text)
                  Assert.Equal(50, main.pbrFuelGauge.Value)
                  Assert.Equal("21/03/05 09:07:00", main.valDateTime.Text)
-                 Assert.Equal("0000300000 777 0 2 8 01 02 03 04 05 06 07 08", main.txtUnexpectedDataChanges.Lines.Last(Function(l) l <> ""))
-                 Assert.DoesNotContain(main.txtUnexpectedDataChanges.Lines, Function(l) l.Contains(" 4D2 "))
+                 Assert.Equal({"0000300000 777 0 2 8 01 02 03 04 05 06 07 08", "0000300000 777 0 2 8 01 02 03 04 05 06 07 08"},
+                              main.txtUnexpectedDataChanges.Lines.Where(Function(l) l <> ""))
              End Sub)
     End Sub
 
