@@ -12,8 +12,8 @@ Public Class SerialTests
         "000012400,4D2,false,1,8,00,00,05,03,15,09,07,00",
         "000012500,490,false,1,8,00,00,00,00,00,12,C0,00"}
 
-    ''' <summary>Runs body while the stand-in sends these lines; returns its capture file.</summary>
-    Private Shared Function WithSniffer(lines As String(), body As Action(Of String)) As String
+    ''' <summary>Runs body, given the capture file, while the stand-in sends these lines.</summary>
+    Private Shared Sub WithSniffer(lines As String(), body As Action(Of String))
         Dim linesPath = NewLog("sniffer.txt")
         File.WriteAllLines(linesPath, lines)
         Dim capture = Path.ChangeExtension(linesPath, ".capture")
@@ -30,8 +30,7 @@ Public Class SerialTests
                 sniffer.WaitForExit(10000)
             End Try
         End Using
-        Return capture
-    End Function
+    End Sub
 
     Private Shared Function RecordedLogs() As String()
         Directory.CreateDirectory(SaveFolder)
