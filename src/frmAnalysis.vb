@@ -148,8 +148,8 @@ Public Class frmAnalysis
                     If chkRealTime.Checked = True Then
                         ' This waits until stopwatch time catches up with the message's offset
                         ' from the seed. Example: seed 5000 ms, message at 5300 ms waits until 300
-                        ' ms have elapsed. Unticking Real Time ends the wait at once.
-                        While CurrentMessageTimeStamp > (sw.ElapsedMilliseconds + LastMessageTimeStamp) And chkRealTime.Checked = True
+                        ' ms have elapsed. Unticking Real Time or pressing Stop ends the wait at once.
+                        While CurrentMessageTimeStamp > (sw.ElapsedMilliseconds + LastMessageTimeStamp) And chkRealTime.Checked = True And playMode
                             System.Windows.Forms.Application.DoEvents() 'ALLOW SCREEN INTERACTION HERE
                         End While
                     End If
@@ -586,6 +586,8 @@ Public Class frmAnalysis
         If playMode = False Then 'START IF NOT PLAYING
             playMode = True
             Me.Activate()
+            ' The next click must reach Pause, Forward or Stop, not this box, which still holds the mouse.
+            picPlayButton.Capture = False
             ' This runs on the UI thread until the file ends. Pause, Step and Stop reach the form
             ' only through the DoEvents calls inside it.
             Form1_ReadFile()
@@ -616,8 +618,8 @@ Public Class frmAnalysis
 
 
     ''' <summary>
-    ''' This flushes buffered scroll text and closes the reader so the read loop cannot continue
-    ''' reading.
+    ''' This flushes buffered scroll text, ends a Real Time wait and closes the reader so the read
+    ''' loop cannot continue reading.
     ''' </summary>
     Private Sub picStopButton_Click(sender As Object, e As EventArgs) Handles picStopButton.Click
         'UPDATE TEXT WHEN BUTTON IS RELEASED OR AT COMPLETION OF FILE

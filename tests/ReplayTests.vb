@@ -93,4 +93,37 @@ Public Class ReplayTests
         Assert.Equal(seen(2) + 101, seen(3))
         Assert.True(seen(3) < 1000, "Stop ends the replay before the end of the log")
     End Sub
+
+    <Fact>
+    Public Sub StopDuringARealTimeWaitEndsPlayAndTheNextPlayRunsToTheEnd()
+        Dim rows = Enumerable.Range(1, 3).Select(Function(i) (i * 300000) & ",0B8,false,2,8,00,00,00,00,0C,80,09,00").ToArray()
+        Dim waitOutlivedStop = False
+        OnUi(Sub()
+                 Dim main = Forms.frmAnalysis
+                 SetField(main, "fileName", NewLog("paced.csv", rows))
+                 main.chkRealTime.Checked = True
+                 Dim ticks = 0
+                 Using user As New Timer With {.Interval = 150}
+                     AddHandler user.Tick, Sub()
+                                               ticks += 1
+                                               If ticks = 1 Then
+                                                   Raise(main, "picStopButton_Click")
+                                               Else
+                                                   ' Still in Play's handler: unticking Real Time is the only other way out.
+                                                   waitOutlivedStop = True
+                                                   main.chkRealTime.Checked = False
+                                               End If
+                                           End Sub
+                     user.Start()
+                     Raise(main, "picPlayButton_Click")
+                 End Using
+                 Assert.False(waitOutlivedStop, "Stop ends the Real Time wait and with it Play")
+                 main.chkRealTime.Checked = True
+                 main.valRPM.Text = ""
+                 Raise(main, "picPlayButton_Click")
+                 Raise(main, "picStopButton_Click")
+                 Assert.Equal(3, GlobalVariables.myCAN_Counter)
+                 Assert.Equal("3200", main.valRPM.Text)
+             End Sub)
+    End Sub
 End Class
