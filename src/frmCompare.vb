@@ -610,10 +610,12 @@ Public Class frmCompare
     '*****************************************************************
     Private Sub checkCompareAvailable()
         ' "Select File" is the label's starting text, and OpenFile's "ERROR" has already been
-        ' mapped to "". The button is only ever enabled here, never disabled.
+        ' mapped to "". Without both files the button is disabled.
         If (Not compareFilename1 = "") And (Not compareFilename1 = "Select File") And
            (Not compareFilename2 = "") And (Not compareFilename2 = "Select File") Then
             btnCompare.Enabled = True
+        Else
+            btnCompare.Enabled = False
         End If
     End Sub
     '*****************************************************************

@@ -18,6 +18,8 @@ Public Class frmConvertBuses
         ' "Select File" is the label's starting text, so it does not count as a chosen file.
         If inputFile <> "" And inputFile <> "Select File" Then
             btnConvert.Enabled = True
+        Else
+            btnConvert.Enabled = False
         End If
     End Sub
 

@@ -17,6 +17,8 @@ Public Class frmConvertFL2SpecialIDs
         ' "Select File" is the label's default text, not a path.
         If (inputFile <> "") And (inputFile <> "Select File") Then
             btnConvert.Enabled = True
+        Else
+            btnConvert.Enabled = False
         End If
     End Sub
 

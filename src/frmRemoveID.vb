@@ -31,6 +31,8 @@ Public Class frmRemoveID
         ' "Select File" is the label's starting text, so it is not a path.
         If inputFile <> "" And inputFile <> "Select File" Then
             btnConvert.Enabled = True
+        Else
+            btnConvert.Enabled = False
         End If
     End Sub
 

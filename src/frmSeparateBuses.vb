@@ -15,10 +15,11 @@ Public Class frmSeparateBuses
     End Sub
 
     Private Sub checkFileAvailable()
-        ' "Select File" is the label's placeholder text, so it never counts as a real path. This
-        ' only enables the button and never disables it.
+        ' "Select File" is the label's placeholder text, so it never counts as a real path.
         If (inputFile <> "" And inputFile <> "Select File") Then
             btnSeparate.Enabled = True
+        Else
+            btnSeparate.Enabled = False
         End If
     End Sub
 

@@ -119,4 +119,26 @@ Public Class ConverterTests
              End Sub)
         Assert.Equal({"1,0B8,false,1,8,00,00,00,00,0C,80,09,00", "2,250,false,2,8,00,00,00,FF,00,00,00,00"}, Rows(Beside(log, " New Bus Numbers.TXT")))
     End Sub
+
+    ''' <summary>Jobs 7, 9, 10, 11 and 13: a cancelled "..." pick leaves no file, so the button that reads it is disabled.</summary>
+    <Theory>
+    <InlineData("frmSeparateBuses", "btnSelectInputFile_Click", "btnSeparate")>
+    <InlineData("frmRemoveID", "btnSelectInputFile_Click", "btnConvert")>
+    <InlineData("frmConvertFL2SpecialIDs", "btnSelectInputFile_Click", "btnConvert")>
+    <InlineData("frmConvertBuses", "btnSelectInputFile_Click", "btnConvert")>
+    <InlineData("frmCompare", "btnCompareFilename2_Click", "btnCompare")>
+    Public Sub ACancelledFilePickDisablesTheButtonThatReadsTheFile(formName As String, pick As String, buttonName As String)
+        Dim log = NewLog("pick.csv", "1,0B8,false,2,8,00,00,00,00,0C,80,09,00")
+        OnUi(Sub()
+                 Dim form = Forms.GetType().GetProperty(formName).GetValue(Forms)
+                 Dim button As Button = form.GetType().GetProperty(buttonName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+                 If formName = "frmCompare" Then RaiseAndAnswerOpenFile(form, "btnCompareFilename1_Click", log)
+                 RaiseAndAnswerOpenFile(form, pick, log)
+                 Assert.True(button.Enabled)
+                 RaiseAndAnswerOpenFile(form, pick, Nothing)
+                 Assert.False(button.Enabled)
+                 RaiseAndAnswerOpenFile(form, pick, log)
+                 Assert.True(button.Enabled)
+             End Sub)
+    End Sub
 End Class

@@ -8,17 +8,7 @@ Public Class ReplayTests
         Dim log = NewLog("open.csv", "1000,460,false,1,8,00,00,00,00,00,00,00,03")
         OnUi(Sub()
                  Dim main = Forms.frmAnalysis
-                 Using user As New Timer With {.Interval = 200}
-                     AddHandler user.Tick, Sub()
-                                               Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Open File Dialog")
-                                               If dialog Is Nothing Then Exit Sub
-                                               user.Stop()
-                                               If choose Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = log
-                                               dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = If(choose, "Open", "Cancel")).PerformClick()
-                                           End Sub
-                     user.Start()
-                     Raise(main, "OpenToolStripMenuItem_Click")
-                 End Using
+                 RaiseAndAnswerOpenFile(main, "OpenToolStripMenuItem_Click", If(choose, log, Nothing))
                  Assert.Equal(If(choose, log, ""), main.Text)
                  Assert.Equal(If(choose, log, ""), Field(main, "fileName"))
              End Sub)

@@ -57,6 +57,22 @@ Friend Module TestSupport
         Return form.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
     End Function
 
+    ''' <summary>Raises a handler that shows File Open's dialog and answers that dialog as a user does:
+    ''' types the path and presses Open, or presses Cancel where the path is Nothing.</summary>
+    Public Sub RaiseAndAnswerOpenFile(form As Object, handler As String, chosenPath As String)
+        Using user As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler user.Tick, Sub()
+                                      Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Open File Dialog")
+                                      If dialog Is Nothing Then Exit Sub
+                                      user.Stop()
+                                      If chosenPath IsNot Nothing Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = chosenPath
+                                      dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = If(chosenPath Is Nothing, "Cancel", "Open")).PerformClick()
+                                  End Sub
+            user.Start()
+            Raise(form, handler)
+        End Using
+    End Sub
+
     ''' <summary>Stands in for File &gt; Open or a form's "..." button: the dialog's answer.</summary>
     Public Sub SetField(form As Object, name As String, value As Object)
         form.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, value)
