@@ -305,8 +305,9 @@ Public Class frmCompare
     ''' <summary>
     ''' Walks both sorted tables together like a merge and writes one row per step to each box, so
     ''' row txtPosition lines up across both panes. missingID 0 means both tables hold the ID and
-    ''' bus, 2 means only file 1 has it, and 1 means only file 2 has it. The walk stops at the first
-    ''' unused slot in table 1 or after 501 rows.
+    ''' bus, 2 means only file 1 has it, and 1 means only file 2 has it. Once table 2 is at its first
+    ''' unused slot, file 2 lacks every ID left in table 1. The walk stops at the first unused slot
+    ''' in table 1 or after 501 rows.
     ''' </summary>
     Private Sub CompareResults()
 
@@ -332,7 +333,8 @@ Public Class frmCompare
                 countArray1 = countArray1 + 1
                 countArray2 = countArray2 + 1
 
-            ElseIf myAnalysisResults1(countArray1).ID < myAnalysisResults2(countArray2).ID Or
+            ElseIf myAnalysisResults2(countArray2).ID = "1000" Or
+                    myAnalysisResults1(countArray1).ID < myAnalysisResults2(countArray2).ID Or
                     (myAnalysisResults1(countArray1).ID = myAnalysisResults2(countArray2).ID And
                     myAnalysisResults1(countArray1).Bus < myAnalysisResults2(countArray2).Bus) Then
                 'Netfile is missing a ID 
@@ -387,7 +389,14 @@ Public Class frmCompare
         End If
 
         ' The side that lacks the record gets no bus, ID or data. A filler of the same width is
-        ' written after the data instead, so both rows stay the same length.
+        ' written first instead, so both rows stay the same length and the data fields' colouring
+        ' finds a line in both boxes.
+        If missingID = 1 Then
+            rtxtCompareFilename1.AppendText("|                                                                                  |")
+        End If
+        If missingID = 2 Then
+            rtxtCompareFilename2.AppendText("|                                                                                  |")
+        End If
         If Not missingID = 1 Then
             rtxtCompareFilename1.AppendText("|")
             rtxtCompareFilename1.AppendText(myAnalysisResults1(Position1).Bus.ToString)
@@ -414,12 +423,6 @@ Public Class frmCompare
         CompareAndFormatData(myAnalysisResults1(Position1).D6, Position1, myAnalysisResults2(Position2).D6, Position2)
         CompareAndFormatData(myAnalysisResults1(Position1).D7, Position1, myAnalysisResults2(Position2).D7, Position2)
 
-        If missingID = 1 Then
-            rtxtCompareFilename1.AppendText("|                                                                                  |")
-        End If
-        If missingID = 2 Then
-            rtxtCompareFilename2.AppendText("|                                                                                  |")
-        End If
         rtxtCompareFilename1.AppendText(Chr(13) & Chr(10))
         rtxtCompareFilename2.AppendText(Chr(13) & Chr(10))
 

@@ -17,15 +17,7 @@ Public Class CompareTests
             "2500,400,false,2,8,02,33,00,00,00,00,00,00",
             "4000,4D2,false,2,8,00,00,05,03,15,09,07,01"}).ToArray())
         OnUi(Sub()
-                 Dim compare = Forms.frmCompare
-                 SetField(compare, "compareFilename1", file1)
-                 compare.lblCompareFilename1.Text = file1
-                 SetField(compare, "compareFilename2", file2)
-                 compare.lblCompareFilename2.Text = file2
-                 compare.cbxFL2Special.Checked = True
-                 compare.Show()
-
-                 Raise(compare, "btnCompare_Click")
+                 Dim compare = CompareFromMenu(file1, file2)
                  Raise(compare, "btnCleanse_Click")
 
                  Dim pane1 = compare.rtxtCompareFilename1.Lines.Where(Function(l) l <> "").ToArray()
@@ -40,6 +32,39 @@ Public Class CompareTests
 
         Dim cleansed = File.ReadAllLines(file2.Substring(0, file2.Length - 3) & "_Cleansed.CSV")
         Assert.Equal({"Time Stamp", "1500", "2500", "4000"}, cleansed.Select(Function(l) l.Split(","c)(0)))
+    End Sub
+
+    ''' <summary>Opens Compare Data from the main window's menu as a new form, picks both logs in
+    ''' its file dialogs and presses Compare (FL2 Special is ticked as the form opens).</summary>
+    Private Shared Function CompareFromMenu(file1 As String, file2 As String) As frmCompare
+        Forms.frmCompare.Dispose()
+        Raise(Forms.frmAnalysis, "CompareDataToolStripMenuItem_Click")
+        Dim compare = Forms.frmCompare
+        RaiseAndAnswerOpenFile(compare, "btnCompareFilename1_Click", file1)
+        RaiseAndAnswerOpenFile(compare, "btnCompareFilename2_Click", file2)
+        Raise(compare, "btnCompare_Click")
+        Return compare
+    End Function
+
+    ''' <summary>The lowest id/bus in one file only (either file), and an id of file 1 that sorts
+    ''' after file 2's last: each id shows once, on a row of its own, against a filler where its
+    ''' file lacks it.</summary>
+    <Theory>
+    <InlineData("010 0B8 4D2", "0B8 4D2")>
+    <InlineData("0B8 4D2", "010 0B8 4D2")>
+    <InlineData("0B8 4D2 7E0", "0B8 4D2")>
+    Public Sub AnIdThatOneFileLacksShowsOnceAgainstAFiller(ids1 As String, ids2 As String)
+        Dim file1 = NewLog("one.csv", ids1.Split(" "c).Select(Function(id) "1000," & id & ",false,2,8,00,00,00,00,0C,80,09,00").ToArray())
+        Dim file2 = NewLog("two.csv", ids2.Split(" "c).Select(Function(id) "1000," & id & ",false,2,8,00,00,00,00,0C,80,09,00").ToArray())
+        Dim allIds = ids1.Split(" "c).Union(ids2.Split(" "c)).OrderBy(Function(id) id, StringComparer.Ordinal).ToArray()
+        OnUi(Sub()
+                 Dim compare = CompareFromMenu(file1, file2)
+                 Dim pane1 = compare.rtxtCompareFilename1.Lines.Where(Function(l) l <> "").ToArray()
+                 Dim pane2 = compare.rtxtCompareFilename2.Lines.Where(Function(l) l <> "").ToArray()
+                 Assert.Equal(allIds.Select(Function(id) If(ids1.Contains(id), id, "")), pane1.Select(AddressOf RowId))
+                 Assert.Equal(allIds.Select(Function(id) If(ids2.Contains(id), id, "")), pane2.Select(AddressOf RowId))
+                 Assert.Equal(pane1.Select(Function(l) l.Length), pane2.Select(Function(l) l.Length))
+             End Sub)
     End Sub
 
     ''' <summary>A pane row is "|bus|id|..."; a row that its file lacks is a blank filler.</summary>
