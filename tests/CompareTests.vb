@@ -54,15 +54,17 @@ Public Class CompareTests
     <InlineData("0B8 4D2", "010 0B8 4D2")>
     <InlineData("0B8 4D2 7E0", "0B8 4D2")>
     Public Sub AnIdThatOneFileLacksShowsOnceAgainstAFiller(ids1 As String, ids2 As String)
-        Dim file1 = NewLog("one.csv", ids1.Split(" "c).Select(Function(id) "1000," & id & ",false,2,8,00,00,00,00,0C,80,09,00").ToArray())
-        Dim file2 = NewLog("two.csv", ids2.Split(" "c).Select(Function(id) "1000," & id & ",false,2,8,00,00,00,00,0C,80,09,00").ToArray())
-        Dim allIds = ids1.Split(" "c).Union(ids2.Split(" "c)).OrderBy(Function(id) id, StringComparer.Ordinal).ToArray()
+        Dim idList1 = ids1.Split(" "c), idList2 = ids2.Split(" "c)
+        Dim rowsOf = Function(ids As String()) ids.Select(Function(id) "1000," & id & ",false,2,8,00,00,00,00,0C,80,09,00").ToArray()
+        Dim file1 = NewLog("one.csv", rowsOf(idList1))
+        Dim file2 = NewLog("two.csv", rowsOf(idList2))
+        Dim allIds = idList1.Union(idList2).OrderBy(Function(id) id, StringComparer.Ordinal).ToArray()
         OnUi(Sub()
                  Dim compare = CompareFromMenu(file1, file2)
                  Dim pane1 = compare.rtxtCompareFilename1.Lines.Where(Function(l) l <> "").ToArray()
                  Dim pane2 = compare.rtxtCompareFilename2.Lines.Where(Function(l) l <> "").ToArray()
-                 Assert.Equal(allIds.Select(Function(id) If(ids1.Contains(id), id, "")), pane1.Select(AddressOf RowId))
-                 Assert.Equal(allIds.Select(Function(id) If(ids2.Contains(id), id, "")), pane2.Select(AddressOf RowId))
+                 Assert.Equal(allIds.Select(Function(id) If(idList1.Contains(id), id, "")), pane1.Select(AddressOf RowId))
+                 Assert.Equal(allIds.Select(Function(id) If(idList2.Contains(id), id, "")), pane2.Select(AddressOf RowId))
                  Assert.Equal(pane1.Select(Function(l) l.Length), pane2.Select(Function(l) l.Length))
              End Sub)
     End Sub
