@@ -35,6 +35,8 @@ Public Class frmAnalysis
         formGraphics.DrawLine(myPen, tmpLocationX + 62, tmpLocationY, tmpLocationX + 62, tmpLocationY + 18)
         formGraphics.DrawLine(myPen, tmpLocationX + 94, tmpLocationY, tmpLocationX + 94, tmpLocationY + 18)
         formGraphics.DrawLine(myPen, tmpLocationX + 125, tmpLocationY, tmpLocationX + 125, tmpLocationY + 18)
+        myPen.Dispose()
+        formGraphics.Dispose()
 
         'POPULATE COM PORTS
         GetSerialPortNames()
@@ -56,8 +58,6 @@ Public Class frmAnalysis
             'SETUP SERIAL OUT PORT
             Dim mySerialPort As System.IO.Ports.SerialPort
             If chkSerialOutput.Checked = True Then
-                ' The port opens only if Serial Output is ticked before Play. Ticking it later
-                ' leaves mySerialPort unset.
                 mySerialPort = My.Computer.Ports.OpenSerialPort(cboComPorts.Text)
                 mySerialPort.BaudRate = 2000000
             End If
@@ -80,6 +80,9 @@ Public Class frmAnalysis
                     currentRow = MyReader.ReadFields
                     ' The header is detected only by the exact first field "Time Stamp".
                     If currentRow(0) = "Time Stamp" Then currentRow = MyReader.ReadFields
+                    If currentRow Is Nothing Then Exit While
+                    ' The slot is cleared first, so a byte that the row leaves empty reads 0.
+                    GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter) = Nothing
                     Dim currentField As String = ""
                     Dim fieldCounter As Integer = 0
                     For Each currentField In currentRow
@@ -113,8 +116,7 @@ Public Class frmAnalysis
                                 ' byte. A hex value above FF throws in CByte.
                                 GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D0 = CByte(Convert.ToUInt16(currentField, 16))
                             Case 6
-                                ' An empty byte field leaves whatever the slot already held. Slots
-                                ' are reused from index 0 on every run.
+                                ' An empty byte field leaves the cleared slot's 0.
                                 If currentField <> "" Then GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D1 = CByte(Convert.ToUInt16(currentField, 16))
                             Case 7
                                 If currentField <> "" Then GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D2 = CByte(Convert.ToUInt16(currentField, 16))
@@ -129,9 +131,9 @@ Public Class frmAnalysis
                             Case 12
                                 If currentField <> "" Then GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D7 = CByte(Convert.ToUInt16(currentField, 16))
                             Case Else
-                                ' A row with more than 13 fields hits Stop, which breaks into an
-                                ' attached debugger.
-                                Stop
+                                ' Fields past D8, such as the empty one after a trailing comma,
+                                ' are ignored.
+                                Exit For
                         End Select
                         fieldCounter += 1
                     Next
@@ -142,8 +144,8 @@ Public Class frmAnalysis
                         'MODE WAS CHANGED > SYNC TIMING TO NOW TO AVOID CLACKING !
                         lastMessageWasRealTime = chkRealTime.Checked
                         ' Toggling Real Time mid-file re-bases the offset on this message's stamp
-                        ' instead of the first one.
-                        LastMessageTimeStamp = CurrentMessageTimeStamp
+                        ' instead of the first one, at the stopwatch's present time.
+                        LastMessageTimeStamp = CurrentMessageTimeStamp - sw.ElapsedMilliseconds
                     End If
                     If chkRealTime.Checked = True Then
                         ' This waits until stopwatch time catches up with the message's offset
@@ -184,6 +186,11 @@ Public Class frmAnalysis
 
                     'SERIAL OUTPUT (IF SELECTED)
                     If chkSerialOutput.Checked Then
+                        ' Serial Output ticked after Play opens the port at this row.
+                        If mySerialPort Is Nothing Then
+                            mySerialPort = My.Computer.Ports.OpenSerialPort(cboComPorts.Text)
+                            mySerialPort.BaudRate = 2000000
+                        End If
                         ' The hex ID goes out in decimal. Example: "4C0" becomes 1216. A non-hex
                         ' ID throws FormatException, which is not caught here.
                         Dim myDecVal As Int32 = Convert.ToInt32(myCAN_Data(GlobalVariables.myCAN_Counter).can_ID, 16)
@@ -252,11 +259,10 @@ Public Class frmAnalysis
                                 If GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D2 = &H40 And GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D3 = 0 Then
                                     'SKIP - ANOMOLY ?
                                 Else
-                                    ' Raw 0xEC00 (60416) gives height 100. 61416 gives 0. Any
-                                    ' result outside 0..255 does not fit the Byte and throws
-                                    ' OverflowException, which the Catch below does not handle.
+                                    ' Raw 0xEC00 (60416) gives height 100. 61416 gives 0. Raw
+                                    ' values outside that band are held to the bar's 0..100.
                                     ' The 0x40/0x00 pair is skipped, leaving the bar as it was.
-                                    valHundred = 100 - ((GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D2 * 256 + GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D3 - 60416) / 10)
+                                    valHundred = Math.Max(0, Math.Min(100, 100 - ((GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D2 * 256 + GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D3 - 60416) / 10)))
                                     picAcceleratorGrey.Height = valHundred
                                     System.Windows.Forms.Application.DoEvents() 'ALLOW SCREEN INTERACTION HERE
                                 End If
@@ -265,9 +271,9 @@ Public Class frmAnalysis
                                 'Clutch Pedal Sensor
                                 Dim valHundred As Byte = 0
                                 ' Raw 19563 gives height 100, and every 8 raw units above it takes
-                                ' off 1. The gear estimate below only runs when this height is 80
-                                ' or more.
-                                valHundred = 100 - ((GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D2 * 256 + GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D3 - 19563) / 8)
+                                ' off 1, held to the bar's 0..100. The gear estimate below only
+                                ' runs when this height is 80 or more.
+                                valHundred = Math.Max(0, Math.Min(100, 100 - ((GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D2 * 256 + GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_D3 - 19563) / 8)))
                                 picClutchGrey.Height = valHundred
 
                                 'GUESS GEAR (IF CLUTCH DEPRESSED "ENOUGH")
@@ -533,10 +539,13 @@ Public Class frmAnalysis
                         End If
                     End If
 
-                    ' This spins on DoEvents until Play, Step or Stop clears pauseMode.
+                    ' This spins on DoEvents until Play, Step or Stop clears pauseMode. The
+                    ' stopwatch stands meanwhile, so Real Time goes on from the paused row.
+                    If pauseMode Then sw.Stop()
                     While pauseMode
                         System.Windows.Forms.Application.DoEvents() 'ALLOW PLAY CONTROLS HERE.
                     End While
+                    sw.Start()
 
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
                     ' The malformed line is reported and skipped, and reading continues.
@@ -553,6 +562,9 @@ Public Class frmAnalysis
             System.Windows.Forms.Application.DoEvents() 'ALLOW SCREEN INTERACTION HERE
             sw.Stop()
             MyReader.Close()
+            If mySerialPort IsNot Nothing Then mySerialPort.Close()
+            ' The replay is over, so the next Play starts it again.
+            playMode = False
         End Using
     End Sub
 
@@ -583,7 +595,8 @@ Public Class frmAnalysis
             pauseMode = False
             Exit Sub
         End If
-        If playMode = False Then 'START IF NOT PLAYING
+        ' A cancelled File > Open, or a path that is not there, leaves nothing to play.
+        If playMode = False And My.Computer.FileSystem.FileExists(fileName) Then 'START IF NOT PLAYING
             playMode = True
             Me.Activate()
             ' The next click must reach Pause, Forward or Stop, not this box, which still holds the mouse.
