@@ -37,6 +37,17 @@ Public Class frmComRecorder
         myCom.StopBits = StopBits.One
     End Sub
 
+    ''' <summary>
+    ''' The next line from the sniffer, or Nothing when none arrives within ReadTimeout (1000 ms).
+    ''' </summary>
+    Private Function ReadComLine() As String
+        Try
+            Return myCom.ReadLine()
+        Catch ex As TimeoutException
+            Return Nothing
+        End Try
+    End Function
+
     Private Sub CloseComPort()
         If (myCom.IsOpen) Then
             myCom.Close()
@@ -54,8 +65,9 @@ Public Class frmComRecorder
         Dim RepeatCheck As Integer = 1
         Dim index1 As UShort
         Do
-            ' Throws TimeoutException if no line arrives within ReadTimeout (1000 ms).
-            Incoming = myCom.ReadLine()
+            ' A device that sends nothing ends the check, and the Data Error branch reports it.
+            Incoming = ReadComLine()
+            If Incoming Is Nothing Then Exit Do
             OutFormatOK = 0
             index1 = 0
             For Each chr As Char In Incoming
@@ -94,47 +106,51 @@ Public Class frmComRecorder
             'Get logfile name        
             logFileName = Now.Year & Format(Now.Month, "00") & Format(Now.Day, "00") & "_" & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & ".CSV"
             file = New StreamWriter("C:\Users\Operator\source\repos\canDrive2\save\" & logFileName)
-            file.Write("Time Stamp,ID,Extended,Bus,LEN,D1,D2,D3,D4,D5,D6,D7,D8" & vbCrLf)
+            ' The log and the port are closed however the recording ends.
+            Try
+                file.Write("Time Stamp,ID,Extended,Bus,LEN,D1,D2,D3,D4,D5,D6,D7,D8" & vbCrLf)
 
-            'Repeat the loop until recording button is pushed 
-            For index = 1 To 10
-                Incoming = myCom.ReadLine()
-            Next
-            watch.Start()
-            Do
-                Incoming = myCom.ReadLine()
-                If Incoming Is Nothing Then
+                'Repeat the loop until recording button is pushed 
+                For index = 1 To 10
+                    Incoming = ReadComLine()
+                Next
+                watch.Start()
+                Do
+                    Incoming = ReadComLine()
+                    If Incoming Is Nothing Then
 
-                Else
-                    ' ReadLine drops the line ending, so it is put back to keep one message per
-                    ' CSV line.
-                    Incoming += vbLf
-                    ' The 21st character is the bus number and is compared to a number. A line
-                    ' shorter than 21 characters makes Substring throw.
-                    If Incoming.Substring(20, 1) = 0 Then
-                        CAN0count += 1
-                    ElseIf Incoming.Substring(20, 1) = 1 Then
-                        CAN1count += 1
+                    Else
+                        ' ReadLine drops the line ending, so it is put back to keep one message per
+                        ' CSV line.
+                        Incoming += vbLf
+                        ' The 21st character is the bus number. A shorter line counts on neither bus.
+                        If Mid(Incoming, 21, 1) = "0" Then
+                            CAN0count += 1
+                        ElseIf Mid(Incoming, 21, 1) = "1" Then
+                            CAN1count += 1
+                        End If
+                        file.Write(Incoming)
+                        ' Lets a Stop click flip recordingStatus so this loop can end.
+                        Application.DoEvents()
                     End If
-                    file.Write(Incoming)
-                    ' Lets a Stop click flip recordingStatus so this loop can end.
-                    Application.DoEvents()
-                End If
 
-                If watch.Elapsed.TotalSeconds >= 1 Then
-                    ' ProgressBar Maximum is the default 100, so values over 100 throw. For
-                    ' example, 4500 CAN0 messages in a second give Int(99.9) = 99, and about 1126
-                    ' CAN1 messages give 99.
-                    pbCan0.Value = Int(0.0222000000222 * CAN0count)
-                    pbCan1.Value = Int(0.08880000206016005 * CAN1count)
-                    ' Counts are reset each second, so the bars show messages per second.
-                    CAN0count = 0
-                    CAN1count = 0
-                    watch.Restart()
-                    Application.DoEvents()
-                End If
-            Loop While recordingStatus = True
-            file.Close()
+                    If watch.Elapsed.TotalSeconds >= 1 Then
+                        ' ProgressBar Maximum is the default 100, so a busier bus shows full. For
+                        ' example, 4500 CAN0 messages in a second give Int(99.9) = 99, and about 1126
+                        ' CAN1 messages give 99.
+                        pbCan0.Value = Math.Min(100, Int(0.0222000000222 * CAN0count))
+                        pbCan1.Value = Math.Min(100, Int(0.08880000206016005 * CAN1count))
+                        ' Counts are reset each second, so the bars show messages per second.
+                        CAN0count = 0
+                        CAN1count = 0
+                        watch.Restart()
+                        Application.DoEvents()
+                    End If
+                Loop While recordingStatus = True
+            Finally
+                file.Close()
+                CloseComPort()
+            End Try
         Else
             lblRecordingStatus.Text = "Data Error..."
             lblRecordingStatus.BackColor = Color.Red
@@ -194,6 +210,7 @@ Public Class frmComRecorder
         Loop
 
         file.Close()
+        file2.Close()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -65,13 +65,16 @@ Public Class SerialTests
         Assert.All(lines.Skip(1), Sub(l) Assert.Contains(l, SnifferLines))
     End Sub
 
-    <Fact>
-    Public Sub RecorderRefusesLinesWithoutTheSnifferFormat()
+    ''' <summary>A line without the sniffer's format, or no line at all within the port's timeout.</summary>
+    <Theory>
+    <InlineData("000012345,0B8,0,0,8,00,00,00,00,0C,80,09,00")>
+    <InlineData("")>
+    Public Sub RecorderRefusesLinesWithoutTheSnifferFormat(line As String)
         Dim before = RecordedLogs()
         Dim statusDuringMessage As String = Nothing
-        Record({"000012345,0B8,0,0,8,00,00,00,00,0C,80,09,00"}, 200,
+        Record(If(line = "", {}, {line}), 200,
                Sub(user, recorder)
-                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                   Dim box = MessageBoxShown()
                    If box Is Nothing Then Exit Sub
                    user.Stop()
                    statusDuringMessage = recorder.lblRecordingStatus.Text
@@ -82,21 +85,45 @@ Public Class SerialTests
         Assert.Equal(before, RecordedLogs())
     End Sub
 
+    ''' <summary>Whether this process still holds the stand-in's port open.</summary>
+    Private Shared Function HoldsThePort() As Boolean
+        Dim info As New ProcessStartInfo("find", "-L /proc/" & Process.GetCurrentProcess().Id & "/fd -samefile /dev/ttyUSB0") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using check = Process.Start(info)
+            Dim found = check.StandardOutput.ReadToEnd()
+            check.WaitForExit()
+            Return found <> ""
+        End Using
+    End Function
+
+    ''' <summary>Serial Output is ticked while the replay waits for its second row; the port is
+    ''' closed again when the replay ends.</summary>
     <Fact>
     Public Sub SerialOutputWritesEachReplayedRowInDecimal()
-        Dim expected = "1000,1216,0,1,8,0,0,0,0,6,0,16,0" & vbCr & vbNullChar & vbLf &
-                       "2000,184,0,2,8,0,0,0,0,12,128,9,0" & vbCr & vbNullChar & vbLf
+        Dim expected = "300000,1216,0,1,8,0,0,0,0,6,0,16,0" & vbCr & vbNullChar & vbLf &
+                       "300001,184,0,2,8,0,0,0,0,12,128,9,0" & vbCr & vbNullChar & vbLf
         Dim written = ""
+        Dim heldAfterPlay = True
         WithSniffer(SnifferLines, Sub(capture)
                                       OnUi(Sub()
                                                Dim main = Forms.frmAnalysis
                                                SetField(main, "fileName", NewLog("out.csv",
-                                                   "1000,4C0,false,1,8,00,00,00,00,06,00,10,00",
-                                                   "2000,0B8,false,2,8,00,00,00,00,0C,80,09,00"))
-                                               main.chkSerialOutput.Checked = True
+                                                   "1000,0B8,false,2,8,00,00,00,00,0C,80,09,00",
+                                                   "300000,4C0,false,1,8,00,00,00,00,06,00,10,00",
+                                                   "300001,0B8,false,2,8,00,00,00,00,0C,80,09,00"))
+                                               main.chkSerialOutput.Checked = False
+                                               main.chkRealTime.Checked = True
                                                main.cboComPorts.Text = "/dev/ttyUSB0"
-                                               Raise(main, "picPlayButton_Click")
-                                               Raise(main, "picStopButton_Click")
+                                               Using user As New Timer With {.Interval = 50}
+                                                   AddHandler user.Tick, Sub()
+                                                                             If GlobalVariables.myCAN_Counter = 0 Then Exit Sub
+                                                                             user.Stop()
+                                                                             main.chkSerialOutput.Checked = True
+                                                                         End Sub
+                                                   user.Start()
+                                                   Raise(main, "picPlayButton_Click")
+                                               End Using
+                                               heldAfterPlay = HoldsThePort()
                                                main.chkSerialOutput.Checked = False
                                            End Sub)
                                       Dim waited = Stopwatch.StartNew()
@@ -106,6 +133,7 @@ Public Class SerialTests
                                       Loop Until written.Length >= expected.Length OrElse waited.ElapsedMilliseconds > 5000
                                   End Sub)
         Assert.Equal(expected, written)
+        Assert.False(heldAfterPlay, "The replay closes the port when it ends")
     End Sub
 
     <Fact>

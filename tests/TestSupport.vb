@@ -53,6 +53,11 @@ Friend Module TestSupport
         form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, EventArgs.Empty})
     End Sub
 
+    ''' <summary>The message box that the program shows, if any.</summary>
+    Public Function MessageBoxShown() As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+    End Function
+
     Public Function Field(form As Object, name As String) As Object
         Return form.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
     End Function
