@@ -71,6 +71,7 @@ Public Class frmCompare
 
                     'ignore 1st line
                     If currentLine(0) = "Time Stamp" Then currentLine = MyFileReader.ReadFields()
+                    If currentLine Is Nothing Then Exit Do
 
                     temp = ""
                     element = 0
@@ -193,8 +194,9 @@ Public Class frmCompare
                                 array(FoundAtPosition).D7 = UpdateValue(array(FoundAtPosition).D7, temp, array(FoundAtPosition).ID)
 
                             Case Else
-                                ' A line with more than 13 fields reaches Stop.
-                                Stop
+                                ' Fields past D8, such as the empty one after a trailing comma,
+                                ' are ignored.
+                                Exit For
 
                         End Select
                         element = element + 1
@@ -205,7 +207,7 @@ Public Class frmCompare
                     If lineCount Mod 20 = 0 Then Application.DoEvents()
 
                     If FoundAtPosition >= 10000000 Then
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16 & 0, "DATA ERROR")
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16 + 0, "DATA ERROR")
                         Exit Do
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
@@ -358,8 +360,9 @@ Public Class frmCompare
 
     Private Sub CompareAndFormatID(Position1 As Integer, Position2 As Integer)
 
-        'compare all the data fields
-        If Compare(myAnalysisResults1(Position1).DLC, myAnalysisResults2(Position2).DLC) = False Or
+        'compare all the data fields; a record that one file lacks never counts as the same
+        If missingID <> 0 Or
+            Compare(myAnalysisResults1(Position1).DLC, myAnalysisResults2(Position2).DLC) = False Or
             Compare(myAnalysisResults1(Position1).D0, myAnalysisResults2(Position2).D0) = False Or
             Compare(myAnalysisResults1(Position1).D1, myAnalysisResults2(Position2).D1) = False Or
             Compare(myAnalysisResults1(Position1).D2, myAnalysisResults2(Position2).D2) = False Or
@@ -378,7 +381,7 @@ Public Class frmCompare
         myAnalysisResults2(Position2).Same = LineCompareEqual
 
 
-        If Position1 = 0 Then
+        If txtPosition = 0 Then
             myStartIndex1 = rtxtCompareFilename1.SelectionStart
             myStartIndex2 = rtxtCompareFilename2.SelectionStart
         Else
@@ -624,6 +627,9 @@ Public Class frmCompare
     '*****************************************************************
     Private Sub btnCompare_Click(sender As Object, e As EventArgs) Handles btnCompare.Click
         btnCompare.Enabled = False
+        ' A new compare starts both panes from their first row.
+        rtxtCompareFilename1.Clear()
+        rtxtCompareFilename2.Clear()
         pgbCompareFilename1.Style = ProgressBarStyle.Marquee
         AnalyseData(myAnalysisResults1, compareFilename1, cbxFL2Special.Checked, rtxtCompareFilename1)
         pgbCompareFilename1.Style = ProgressBarStyle.Blocks
@@ -660,59 +666,63 @@ Public Class frmCompare
         End If
 
         Try
-            Dim MyFileReader1 As New Microsoft.VisualBasic.FileIO.TextFieldParser(lblCompareFilename2.Text)
-            MyFileReader1.TextFieldType = FileIO.FieldType.Delimited
-            MyFileReader1.SetDelimiters(",")
+            ' The Using blocks close both files however the loop ends.
+            Using MyFileReader1 As New Microsoft.VisualBasic.FileIO.TextFieldParser(lblCompareFilename2.Text)
+                MyFileReader1.TextFieldType = FileIO.FieldType.Delimited
+                MyFileReader1.SetDelimiters(",")
 
-            Dim myStreamWriter As New StreamWriter(filename_cleansed, False)
+                Using myStreamWriter As New StreamWriter(filename_cleansed, False)
 
-            Dim currentLine As String()
-            Dim tempID As String
-            Dim j As Integer
+                    Dim currentLine As String()
+                    Dim tempID As String
+                    Dim j As Integer
 
-            Do While Not MyFileReader1.EndOfData
-                currentLine = MyFileReader1.ReadFields()
+                    Do While Not MyFileReader1.EndOfData
+                        currentLine = MyFileReader1.ReadFields()
 
-                ' The header row is copied so the cleansed file keeps its column names.
-                If currentLine(0) = "Time Stamp" Then
-                    myStreamWriter.Write(currentLine(0))
-                    For index = 1 To currentLine.Length - 1
-                        myStreamWriter.Write("," & currentLine(index))
-                    Next
-                    myStreamWriter.Write(Chr(13) & Chr(10))
-                    'ignore 1st line
-                    currentLine = MyFileReader1.ReadFields()
-                End If
-
-                tempID = currentLine(1)
-                'adjust value of ID to be concatonation in FL2 special
-                If special_FL2 Then
-                    If tempID = "400" Or tempID = "401" Or tempID = "405" _
-                       Or tempID = "407" Then
-                        tempID = tempID & "_" & currentLine(5)
-                    End If
-                    If currentLine(1) = "4EC" Then
-                        tempID = tempID & "_" & currentLine(6)
-                    End If
-                End If
-
-                'find ID values in results
-                For j = 0 To myAnalysisResults2.Length - 1
-                    If tempID = myAnalysisResults2(j).ID Then
-                        If currentLine(3) = myAnalysisResults2(j).Bus And Not myAnalysisResults2(j).Same Then
-                            'only write entries not matched
+                        ' The header row is copied so the cleansed file keeps its column names.
+                        If currentLine(0) = "Time Stamp" Then
                             myStreamWriter.Write(currentLine(0))
                             For index = 1 To currentLine.Length - 1
                                 myStreamWriter.Write("," & currentLine(index))
                             Next
                             myStreamWriter.Write(Chr(13) & Chr(10))
-                            Exit For
+                            'ignore 1st line
+                            currentLine = MyFileReader1.ReadFields()
+                            If currentLine Is Nothing Then Exit Do
                         End If
-                    End If
-                Next
-            Loop
-            MyFileReader1.Close()
-            myStreamWriter.Close()
+
+                        tempID = currentLine(1)
+                        'adjust value of ID to be concatonation in FL2 special
+                        If special_FL2 Then
+                            If tempID = "400" Or tempID = "401" Or tempID = "405" _
+                               Or tempID = "407" Then
+                                tempID = tempID & "_" & currentLine(5)
+                            End If
+                            If currentLine(1) = "4EC" Then
+                                tempID = tempID & "_" & currentLine(6)
+                            End If
+                        End If
+
+                        'find ID values in results
+                        For j = 0 To myAnalysisResults2.Length - 1
+                            If tempID = myAnalysisResults2(j).ID Then
+                                If currentLine(3) = myAnalysisResults2(j).Bus And Not myAnalysisResults2(j).Same Then
+                                    'only write entries not matched
+                                    myStreamWriter.Write(currentLine(0))
+                                    For index = 1 To currentLine.Length - 1
+                                        myStreamWriter.Write("," & currentLine(index))
+                                    Next
+                                    myStreamWriter.Write(Chr(13) & Chr(10))
+                                    Exit For
+                                End If
+                            End If
+                        Next
+                    Loop
+                    MyFileReader1.Close()
+                    myStreamWriter.Close()
+                End Using
+            End Using
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.YesNoCancel, "ERROR")

@@ -13,6 +13,7 @@ Public Class CompareTests
         Dim file2 = NewLog("c2.csv", common.Concat({
             "1000,0B8,false,2,8,00,00,00,00,0C,80,09,00",
             "1500,220,false,2,8,00,11,00,00,00,00,22,00",
+            "1700,300,false,2,8,01,00,00,00,00,00,00,00",
             "2000,400,false,2,8,01,00,00,00,00,00,00,00",
             "2500,400,false,2,8,02,33,00,00,00,00,00,00",
             "4000,4D2,false,2,8,00,00,05,03,15,09,07,01"}).ToArray())
@@ -22,16 +23,23 @@ Public Class CompareTests
 
                  Dim pane1 = compare.rtxtCompareFilename1.Lines.Where(Function(l) l <> "").ToArray()
                  Dim pane2 = compare.rtxtCompareFilename2.Lines.Where(Function(l) l <> "").ToArray()
-                 Assert.Equal({"0B8", "", "400_01", "", "490", "4D2", "500"}, pane1.Take(7).Select(AddressOf RowId))
-                 Assert.Equal({"0B8", "220", "400_01", "400_02", "", "4D2", "500"}, pane2.Take(7).Select(AddressOf RowId))
+                 Assert.Equal({"0B8", "", "", "400_01", "", "490", "4D2", "500"}, pane1.Take(8).Select(AddressOf RowId))
+                 Assert.Equal({"0B8", "220", "300", "400_01", "400_02", "", "4D2", "500"}, pane2.Take(8).Select(AddressOf RowId))
                  Assert.Equal("53B", RowId(pane1.Last()))
                  Assert.Equal(pane1.Select(Function(l) l.Length), pane2.Select(Function(l) l.Length))
-                 Assert.Contains("   00   |", pane1(5))
-                 Assert.Contains("   01   |", pane2(5))
+                 Assert.Contains("   00   |", pane1(6))
+                 Assert.Contains("   01   |", pane2(6))
+
+                 ' A second compare in the same form shows the same rows, not the first's as well.
+                 RaiseAndAnswerOpenFile(compare, "btnCompareFilename2_Click", file2)
+                 Raise(compare, "btnCompare_Click")
+                 Assert.Equal(pane1, compare.rtxtCompareFilename1.Lines.Where(Function(l) l <> ""))
+                 Assert.Equal(pane2, compare.rtxtCompareFilename2.Lines.Where(Function(l) l <> ""))
              End Sub)
 
+        ' 300 is only in file 2, with the bytes of file 1's next record: it is kept too.
         Dim cleansed = File.ReadAllLines(file2.Substring(0, file2.Length - 3) & "_Cleansed.CSV")
-        Assert.Equal({"Time Stamp", "1500", "2500", "4000"}, cleansed.Select(Function(l) l.Split(","c)(0)))
+        Assert.Equal({"Time Stamp", "1500", "1700", "2500", "4000"}, cleansed.Select(Function(l) l.Split(","c)(0)))
     End Sub
 
     ''' <summary>Opens Compare Data from the main window's menu as a new form, picks both logs in
