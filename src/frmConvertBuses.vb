@@ -34,6 +34,7 @@ Public Class frmConvertBuses
 
         btnConvert.Text = "Busy"
         btnConvert.Enabled = False
+        btnSelectInputFile.Enabled = False
 
         ' CSV Logging File Selection
         myCSVFileParser = New TextFieldParser(inputFile)
@@ -43,14 +44,17 @@ Public Class frmConvertBuses
             myCAN_Counter = 0
             While Not myCSVFileParser.EndOfData
                 Try
-                    ' This keeps the form responsive during a long file. The button was disabled
-                    ' first so it cannot start a second run meanwhile.
+                    ' This keeps the form responsive during a long file. Both buttons were
+                    ' disabled first so neither a second run nor another file can start meanwhile.
                     Application.DoEvents()
                     Dim fields As String() = myCSVFileParser.ReadFields()
 
                     ' This test runs on every row, so any row whose first field is "Time Stamp" is
                     ' replaced by the row after it.
                     If fields(0) = "Time Stamp" Then fields = myCSVFileParser.ReadFields()
+                    If fields Is Nothing Then Exit While
+                    ' The slot is cleared first, so a byte that the row leaves empty is written as 00.
+                    myCAN_Data(myCAN_Counter) = Nothing
 
                     Dim tString As String = ""
                     Dim thisToken As Integer = 0
@@ -58,7 +62,7 @@ Public Class frmConvertBuses
                         Select Case thisToken
                             Case 0 'Time Stamp as Unsigned Int
                                 With myCAN_Data(myCAN_Counter)
-                                    .can_us = Convert.ToInt32(tString).ToString
+                                    .can_us = Convert.ToInt64(tString).ToString
                                 End With
                             Case 1 'Identifier
                                 myCAN_Data(myCAN_Counter).can_ID = tString.ToString
@@ -79,8 +83,7 @@ Public Class frmConvertBuses
                                 ' so "a" comes out as "0A".
                                 myCAN_Data(myCAN_Counter).can_D0 = Convert.ToUInt16(tString, 16)
                             Case 6 'Data Byte 1
-                                ' An empty byte field leaves that slot's byte unassigned, so the
-                                ' output shows whatever it already held.
+                                ' An empty byte field leaves the cleared slot's 0.
                                 If tString = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D1 = Convert.ToUInt16(tString, 16)
                             Case 7
@@ -102,7 +105,9 @@ Public Class frmConvertBuses
                                 If tString = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(tString, 16)
                             Case Else
-                                Stop 'Something wrong
+                                ' Fields past D8, such as the empty one after a trailing comma,
+                                ' are ignored.
+                                Exit For
                         End Select
                         thisToken += 1
                     Next
@@ -155,6 +160,9 @@ Public Class frmConvertBuses
                     ' A malformed line is skipped without advancing the counter.
                     MsgBox("Line " & ex.Message &
                     "is not valid and will be skipped.")
+                Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException Or TypeOf ex Is InvalidCastException Or TypeOf ex Is ArgumentException
+                    ' A row whose fields do not convert is skipped the same way.
+                    MsgBox("A line is not valid and will be skipped: " & ex.Message)
                 End Try
             End While
             myCSVFileParser.Close()
@@ -169,6 +177,7 @@ Public Class frmConvertBuses
             ' The button stays disabled until another file is picked, which runs
             ' checkFileAvailable again.
             btnConvert.Enabled = False
+            btnSelectInputFile.Enabled = True
 
         End Using
 

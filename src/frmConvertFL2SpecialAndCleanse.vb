@@ -21,8 +21,8 @@ Public Class frmConvertFL2SpecialAndCleanse
     End Sub
 
     ''' <summary>
-    ''' Converts the whole file in one pass on the UI thread. Any exception other than
-    ''' MalformedLineException leaves the handler, and the button stays at "Busy".
+    ''' Converts the whole file in one pass on the UI thread. A malformed row, or one whose fields
+    ''' do not convert, is reported and skipped.
     ''' </summary>
     Private Sub btnSeparate_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
         Dim CANWriter As StreamWriter
@@ -30,6 +30,7 @@ Public Class frmConvertFL2SpecialAndCleanse
         Dim boolFirstWrite As Boolean = False
         btnConvert.Text = "Busy"
         btnConvert.Enabled = False
+        btnSelectInputFile.Enabled = False
         Using MyReader As New TextFieldParser(inputFile)
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             MyReader.SetDelimiters(",")
@@ -37,8 +38,8 @@ Public Class frmConvertFL2SpecialAndCleanse
             myCAN_Counter = 0
             Do While Not MyReader.EndOfData
                 Try
-                    ' Keeps the form responsive during a long file. The Convert button is already
-                    ' disabled, so it cannot be clicked again.
+                    ' Keeps the form responsive during a long file. The Convert and file buttons
+                    ' are already disabled, so neither can be clicked meanwhile.
                     Application.DoEvents()
                     Dim currentRecord As String()
                     currentRecord = MyReader.ReadFields()
@@ -46,6 +47,10 @@ Public Class frmConvertFL2SpecialAndCleanse
                     If (currentRecord(0) = "Time Stamp") Then
                         currentRecord = MyReader.ReadFields()
                     End If
+                    If currentRecord Is Nothing Then Exit Do
+                    ' The slot is cleared first, so a byte that the row leaves empty is written as
+                    ' 00, even where a dropped record used the slot before.
+                    myCAN_Data(myCAN_Counter) = Nothing
                     Dim currentField As String = ""
                     Dim x As Integer = 0
 
@@ -53,7 +58,7 @@ Public Class frmConvertFL2SpecialAndCleanse
                         Select Case x
                             Case 0
                                 ' The timestamp must parse as an integer. It is stored as text.
-                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt32(currentField).ToString
+                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(currentField).ToString
                             Case 1
                                 myCAN_Data(myCAN_Counter).can_ID = currentField.ToString
                             Case 2
@@ -68,7 +73,7 @@ Public Class frmConvertFL2SpecialAndCleanse
                                 myCAN_Data(myCAN_Counter).can_DLC = CByte(currentField)
                             Case 5
                                 ' Data bytes are hex text. D0 must be present, while D1 to D7 may
-                                ' be empty and are then left unset.
+                                ' be empty and then stay 0.
                                 myCAN_Data(myCAN_Counter).can_D0 = Convert.ToUInt16(currentField, 16)
                             Case 6
                                 If currentField = "" Then
@@ -106,8 +111,9 @@ Public Class frmConvertFL2SpecialAndCleanse
                                 End If
                                 myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(currentField, 16)
                             Case Else
-                                ' A row with more than 13 fields reaches Stop.
-                                Stop
+                                ' Fields past D8, such as the empty one after a trailing comma,
+                                ' are ignored.
+                                Exit For
                         End Select
 GetNext:
                         x += 1
@@ -186,6 +192,9 @@ GetNext:
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
                     MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException Or TypeOf ex Is InvalidCastException Or TypeOf ex Is ArgumentException
+                    ' A row whose fields do not convert is skipped the same way.
+                    MsgBox("A line is not valid and will be skipped: " & ex.Message)
                 End Try
             Loop
             MyReader.Close()
@@ -194,6 +203,7 @@ GetNext:
             btnConvert.Text = "Done"
             ' The button ends disabled, showing "Done", until another input file is selected.
             btnConvert.Enabled = False
+            btnSelectInputFile.Enabled = True
         End Using
     End Sub
 End Class

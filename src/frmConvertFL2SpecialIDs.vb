@@ -27,6 +27,7 @@ Public Class frmConvertFL2SpecialIDs
         Dim logHeadingDone As Boolean = False
         btnConvert.Text = "Busy"
         btnConvert.Enabled = False
+        btnSelectInputFile.Enabled = False
         Using MyReader As New TextFieldParser(inputFile)
             MyReader.TextFieldType = FieldType.Delimited
             MyReader.SetDelimiters(",")
@@ -37,8 +38,8 @@ Public Class frmConvertFL2SpecialIDs
             Dim logWriter As StreamWriter
             Do While Not MyReader.EndOfData
                 Try
-                    ' This keeps the form responsive. The button was disabled first, so a second
-                    ' run cannot start meanwhile.
+                    ' This keeps the form responsive. Both buttons were disabled first, so neither
+                    ' a second run nor another file can start meanwhile.
                     Application.DoEvents()
                     Dim currentRow As String()
 
@@ -51,6 +52,9 @@ Public Class frmConvertFL2SpecialIDs
                         ' Any later row with that text is dropped the same way.
                         currentRow = MyReader.ReadFields()
                     End If
+                    If currentRow Is Nothing Then Exit Do
+                    ' The slot is cleared first, so a byte that the row leaves empty is written as 00.
+                    myCAN_Data(myCAN_Counter) = Nothing
                     Dim currentField As String = ""
                     Dim fieldCounter As Integer = 0
                     For Each currentField In currentRow
@@ -58,7 +62,7 @@ Public Class frmConvertFL2SpecialIDs
                             Case 0
                                 ' The timestamp is rewritten as plain decimal, e.g. "00123"
                                 ' becomes "123".
-                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt32(currentField).ToString
+                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(currentField).ToString
                             Case 1
                                 myCAN_Data(myCAN_Counter).can_ID = currentField.ToString 'could be hex or decimal
                             Case 2
@@ -73,7 +77,7 @@ Public Class frmConvertFL2SpecialIDs
                             Case 5
                                 myCAN_Data(myCAN_Counter).can_D0 = Convert.ToUInt16(currentField, 16)
                             Case 6
-                                ' An empty byte field leaves that slot's existing value untouched.
+                                ' An empty byte field leaves the cleared slot's 0.
                                 If currentField = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D1 = Convert.ToUInt16(currentField, 16)
                             Case 7
@@ -95,7 +99,9 @@ Public Class frmConvertFL2SpecialIDs
                                 If currentField = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(currentField, 16)
                             Case Else
-                                Stop
+                                ' Fields past D8, such as the empty one after a trailing comma,
+                                ' are ignored.
+                                Exit For
                         End Select
                         fieldCounter += 1
                     Next
@@ -155,12 +161,15 @@ Public Class frmConvertFL2SpecialIDs
 
                     ' Reading stops at 10,000,000 rows, so the rest of the input is not converted.
                     If myCAN_Counter >= 10000000 Then
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical & MsgBoxStyle.OkOnly, "DATA ERROR")
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "DATA ERROR")
                         Exit Do
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
                     ' The bad line is reported and skipped, and parsing goes on with the next one.
                     MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException Or TypeOf ex Is InvalidCastException Or TypeOf ex Is ArgumentException
+                    ' A row whose fields do not convert is skipped the same way.
+                    MsgBox("A line is not valid and will be skipped: " & ex.Message)
                 End Try
             Loop
             MyReader.Close()
@@ -172,6 +181,7 @@ Public Class frmConvertFL2SpecialIDs
             btnConvert.Enabled = True
             btnConvert.Text = "Done"
             btnConvert.Enabled = False
+            btnSelectInputFile.Enabled = True
         End Using
     End Sub
 

@@ -115,6 +115,7 @@ Partial Class frmPointInTime
         '
         'btnFind
         '
+        Me.btnFind.Enabled = False
         Me.btnFind.Location = New System.Drawing.Point(306, 168)
         Me.btnFind.Name = "btnFind"
         Me.btnFind.Size = New System.Drawing.Size(75, 23)

@@ -20,7 +20,7 @@ Public Class frmPointInTime
     ''' <summary>
     ''' Searches the loaded capture for the first run of 4D2 frames whose clock bytes equal the
     ''' entered date and time, and shows every row from the first matching 4D2 frame up to and
-    ''' including the next non-matching 4D2 frame.
+    ''' including the next non-matching 4D2 frame, or to the end of the file.
     ''' </summary>
     Private Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
         If txtDate.MaskCompleted And txtTime.MaskCompleted Then
@@ -36,6 +36,9 @@ Public Class frmPointInTime
             timeSeconds_0x04D2_D7 = Convert.ToInt32(Mid(txtTime.Text, 7, 2))
 
             splitDateTime = False
+        Else
+            MsgBox("Enter a complete date and time.", MsgBoxStyle.Exclamation, "Point in Time")
+            Exit Sub
         End If
 
         Using objectReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(mainFileName)
@@ -84,6 +87,7 @@ Public Class frmPointInTime
                         ' rows only, starting at 0.
                         currentFields = objectReader.ReadFields()
                     End If
+                    If currentFields Is Nothing Then Exit While
 
                     packetBuilder = ""
                     fieldCounter = 0
@@ -95,6 +99,8 @@ Public Class frmPointInTime
 
                     For Each currentField In currentFields
                         packetBuilder = currentField
+                        ' An empty byte field of a short frame reads as 0.
+                        If packetBuilder = "" Then packetBuilder = "0"
                         If fieldCounter = 0 Then
                             finalCheckMSD2 = packetBuilder
                         End If
@@ -222,6 +228,11 @@ Public Class frmPointInTime
                 End Try
             End While
 
+            ' A run still open when the file ends finishes at the last row.
+            If splitDateTime = True Then
+                splitDateTime = False
+                currentFinish = counter - 1
+            End If
             ' Flush whatever is still buffered after the loop ends or exits early.
             txtSelection.AppendText(myScreenUpdateText)
             objectReader.Close()
@@ -241,6 +252,8 @@ Public Class frmPointInTime
         End If
 
         lblMainFileName.Text = mainFileName
+        ' Find reads the file, so it waits for one.
+        btnFind.Enabled = (mainFileName <> "")
     End Sub
 
     Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click

@@ -38,8 +38,16 @@ Public Class frmRemoveID
 
     Private Sub btnConvert_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
         Dim Removed As Boolean = False
+        ' Each byte filter must be "??" or hex, as the row test below reads it.
+        For Each filter As TextBox In {txtD0, txtD1, txtD2, txtD3, txtD4, txtD5, txtD6, txtD7}
+            If filter.Text <> "??" And Not Integer.TryParse(filter.Text, Globalization.NumberStyles.HexNumber, Nothing, Nothing) Then
+                MsgBox("Each byte filter must be ?? or a hex byte.", MsgBoxStyle.Exclamation, "Remove ID")
+                Exit Sub
+            End If
+        Next
         btnConvert.Text = "Busy"
         btnConvert.Enabled = False
+        btnSelectInputFile.Enabled = False
 
         MyReader = New TextFieldParser(inputFile)
         ' The last four characters are cut off as the extension. For example, "C:\run.csv" with ID
@@ -55,7 +63,8 @@ Public Class frmRemoveID
 
             While Not MyReader.EndOfData
                 Try
-                    ' Keeps the form responsive while a long log is read.
+                    ' Keeps the form responsive while a long log is read. Both buttons are
+                    ' disabled, so neither a second run nor another file can start meanwhile.
                     Application.DoEvents()
                     Dim currentRow As String()
                     Dim currentField As String = ""
@@ -70,6 +79,10 @@ Public Class frmRemoveID
                         currentRow = MyReader.ReadFields()
 
                     End If
+                    If currentRow Is Nothing Then Exit While
+                    ' The slot is cleared first, so a byte that the row leaves empty is written and
+                    ' matched as 00.
+                    myCAN_Data(myCAN_Counter) = Nothing
 
                     fieldNumber = 0
                     For Each currentField In currentRow
@@ -77,7 +90,7 @@ Public Class frmRemoveID
                         Select Case fieldNumber
                             Case 0
                                 With myCAN_Data(myCAN_Counter)
-                                    .can_us = Convert.ToInt32(currentField).ToString
+                                    .can_us = Convert.ToInt64(currentField).ToString
                                 End With
                             Case 1
                                 myCAN_Data(myCAN_Counter).can_ID = currentField.ToString
@@ -120,8 +133,9 @@ Public Class frmRemoveID
                                 If currentField = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(currentField, 16)
                             Case Else
-                                ' A row with more than 13 fields stops in the debugger.
-                                Debugger.Break()
+                                ' Fields past D8, such as the empty one after a trailing comma,
+                                ' are ignored.
+                                Exit For
                         End Select
 
                         fieldNumber = fieldNumber + 1
@@ -188,6 +202,9 @@ Public Class frmRemoveID
                 Catch ex As MalformedLineException
                     ' The bad line is reported and skipped, and reading continues.
                     MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException Or TypeOf ex Is InvalidCastException Or TypeOf ex Is ArgumentException
+                    ' A row whose fields do not convert is skipped the same way.
+                    MsgBox("A line is not valid and will be skipped: " & ex.Message)
                 End Try
             End While
             ' Closing the writers flushes their output to disk.
@@ -200,6 +217,7 @@ Public Class frmRemoveID
             btnConvert.Text = "Done"
             ' The button stays disabled until a file is picked again.
             btnConvert.Enabled = False
+            btnSelectInputFile.Enabled = True
         End Using
 
     End Sub

@@ -37,8 +37,10 @@ Public Class frmSeparateBuses
         Dim Bus3Exists As Boolean = False
 
         btnSeparate.Text = "Busy"
-        ' The button stays disabled during the run so DoEvents below cannot start a second run.
+        ' The buttons stay disabled during the run so DoEvents below cannot start a second run or
+        ' pick another file.
         btnSeparate.Enabled = False
+        btnSelectInputFile.Enabled = False
 
         currentReader = New Microsoft.VisualBasic.FileIO.TextFieldParser(inputFile)
         Using currentReader
@@ -48,8 +50,8 @@ Public Class frmSeparateBuses
             ' index 0.
             myCAN_Counter = 0
             Do While Not currentReader.EndOfData
-                ' Only malformed lines are caught here. Any other exception, such as a bad number,
-                ' ends the whole run.
+                ' Malformed lines, and rows whose fields do not convert, are reported and
+                ' skipped.
                 Try
                     Application.DoEvents()
                     Dim currentfields As String()
@@ -57,6 +59,9 @@ Public Class frmSeparateBuses
                     currentfields = currentReader.ReadFields()
                     ' The header row is skipped by reading the next record in its place.
                     If currentfields(0) = "Time Stamp" Then currentfields = currentReader.ReadFields()
+                    If currentfields Is Nothing Then Exit Do
+                    ' The slot is cleared first, so a byte that the row leaves empty is written as 00.
+                    myCAN_Data(myCAN_Counter) = Nothing
                     Dim BytesLine As String = ""
                     Dim currentIndex As Integer = 0
 
@@ -65,7 +70,7 @@ Public Class frmSeparateBuses
                         BytesLine = currentfield
                         Select Case currentIndex
                             Case 0
-                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt32(BytesLine).ToString
+                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(BytesLine).ToString
                             Case 1
                                 myCAN_Data(myCAN_Counter).can_ID = BytesLine.ToString
                             Case 2
@@ -82,7 +87,7 @@ Public Class frmSeparateBuses
                                 ' Data bytes are hex text, for example "1F" becomes 31.
                                 myCAN_Data(myCAN_Counter).can_D0 = Convert.ToUInt16(BytesLine, 16)
                             Case 6
-                                ' An empty byte field leaves that stored value unchanged.
+                                ' An empty byte field leaves the cleared slot's 0.
                                 If BytesLine = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D1 = Convert.ToUInt16(BytesLine, 16)
                             Case 7
@@ -104,8 +109,9 @@ Public Class frmSeparateBuses
                                 If BytesLine = "" Then Exit Select
                                 myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(BytesLine, 16)
                             Case Else
-                                ' Fields past index 12 are not stored.
-                                Debugger.Break()
+                                ' Fields past index 12, such as the empty one after a trailing
+                                ' comma, are ignored.
+                                Exit For
                         End Select
                         currentIndex = currentIndex + 1
                     Next
@@ -172,7 +178,7 @@ Public Class frmSeparateBuses
                             End If
                             Bus3.Write(myLine)
                         Case Else
-                            Debugger.Break()
+                            ' Rows of any other bus are left out.
                     End Select
 
                     ' Each record gets its own slot in myCAN_Data.
@@ -189,6 +195,9 @@ Public Class frmSeparateBuses
 
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
                     MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                Catch ex As Exception When TypeOf ex Is FormatException Or TypeOf ex Is OverflowException Or TypeOf ex Is InvalidCastException Or TypeOf ex Is ArgumentException
+                    ' A row whose fields do not convert is skipped the same way.
+                    MsgBox("A line is not valid and will be skipped: " & ex.Message)
                 End Try
             Loop
             currentReader.Close()
@@ -205,6 +214,7 @@ Public Class frmSeparateBuses
             btnSeparate.Enabled = True
             btnSeparate.Text = "Done"
             btnSeparate.Enabled = False
+            btnSelectInputFile.Enabled = True
 
         End Using
     End Sub

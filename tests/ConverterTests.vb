@@ -20,6 +20,7 @@ Public Class ConverterTests
     Public Sub PointInTimeFindsTheFirstRunOf4D2FramesWithThatClock()
         Dim log = NewLog("pit.csv",
             "100,0B8,false,2,8,00,00,00,00,0C,80,09,00",
+            "150,0B8,false,2,2,0C,80,,,,,,",
             "200,4D2,false,2,8,00,00,15,03,05,09,07,00",
             "300,490,false,2,8,00,00,00,00,00,12,C0,00",
             "400,4D2,false,2,8,00,00,15,03,05,09,07,00",
@@ -32,10 +33,78 @@ Public Class ConverterTests
                  finder.txtDate.Text = "05/03/2021"
                  finder.txtTime.Text = "09:07:00"
                  Raise(finder, "btnFind_Click")
-                 Assert.Equal("Start:1 to 5 = 4", finder.lblStatusOfSelection.Text)
+                 Assert.Equal("Start:2 to 6 = 4", finder.lblStatusOfSelection.Text)
                  Assert.Equal({"200", "300", "400", "500", "600"}, finder.txtSelection.Lines.Where(Function(l) l <> "").Select(Function(l) l.Split(","c)(0)))
                  Assert.Equal("200,4D2,false,2,8,00,00,15,03,05,09,07,00", finder.txtSelection.Lines(0))
              End Sub)
+    End Sub
+
+    ''' <summary>Each converter run a second time, on a log of microsecond stamps past Int32 with a
+    ''' short frame and a row whose byte is not hex: the short frame's missing bytes are 00, not the
+    ''' first run's; the bad row is reported and skipped; the file pick is closed while it runs.</summary>
+    <Theory>
+    <InlineData("frmSeparateBuses", "btnSeparate_Click", "btnSeparate", " bus 2.TXT", 2)>
+    <InlineData("frmRemoveID", "btnConvert_Click", "btnConvert", " with 4D2 removed.TXT", 2)>
+    <InlineData("frmConvertFL2SpecialIDs", "btnSeparate_Click", "btnConvert", " FL2 Replaced.TXT", 2)>
+    <InlineData("frmConvertFL2SpecialAndCleanse", "btnSeparate_Click", "btnConvert", " FL2 Optimized.TXT", 2)>
+    <InlineData("frmConvertBuses", "btnSeparate_Click", "btnConvert", " New Bus Numbers.TXT", 3)>
+    Public Sub ASecondRunWritesOnlyItsOwnRows(formName As String, handler As String, buttonName As String, suffix As String, bus As Integer)
+        Dim first = NewLog("first.csv", "1,0B8,false,2,8,11,22,33,44,55,66,77,88")
+        Dim second = NewLog("second.csv",
+            "3000000000,0B8,false,2,2,AA,BB,,,,,,",
+            "3000000001,0B8,false,2,8,ZZ,00,00,00,00,00,00,00")
+        Dim messages = 0
+        Dim pickOpenDuringRun = False
+        OnUi(Sub()
+                 Dim form = Forms.GetType().GetProperty(formName).GetValue(Forms)
+                 Dim prop = Function(name As String) form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+                 If formName = "frmRemoveID" Then prop("txtID").Text = "4D2"
+                 SetField(form, "inputFile", first)
+                 Raise(form, handler)
+                 SetField(form, "inputFile", second)
+                 Using user As New Timer With {.Interval = 50}
+                     AddHandler user.Tick, Sub()
+                                               Dim box = MessageBoxShown()
+                                               If box Is Nothing Then Exit Sub
+                                               messages += 1
+                                               pickOpenDuringRun = pickOpenDuringRun Or CType(prop("btnSelectInputFile"), Button).Enabled
+                                               box.Close()
+                                           End Sub
+                     user.Start()
+                     Raise(form, handler)
+                 End Using
+                 Assert.Equal("Done", CType(prop(buttonName), Button).Text)
+                 Assert.True(CType(prop("btnSelectInputFile"), Button).Enabled)
+             End Sub)
+        Assert.Equal({"3000000000,0B8,false," & bus & ",2,AA,BB,00,00,00,00,00,00"}, Rows(Beside(second, suffix)))
+        Assert.Equal(1, messages)
+        Assert.False(pickOpenDuringRun, "The file pick is closed while the run goes on")
+    End Sub
+
+    <Fact>
+    Public Sub RemoveIdRefusesAByteFilterThatIsNotHex()
+        Dim log = NewLog("filter.csv", "1,4D2,false,2,8,00,00,05,03,15,09,07,00")
+        Dim refused = False
+        OnUi(Sub()
+                 Dim remover = Forms.frmRemoveID
+                 SetField(remover, "inputFile", log)
+                 remover.txtID.Text = "4D2"
+                 remover.txtD1.Text = ""
+                 Using user As New Timer With {.Interval = 50}
+                     AddHandler user.Tick, Sub()
+                                               Dim box = MessageBoxShown()
+                                               If box Is Nothing Then Exit Sub
+                                               refused = True
+                                               box.Close()
+                                           End Sub
+                     user.Start()
+                     Raise(remover, "btnConvert_Click")
+                 End Using
+                 remover.txtD1.Text = "??"
+                 Assert.NotEqual("Busy", remover.btnConvert.Text)
+             End Sub)
+        Assert.True(refused)
+        Assert.False(File.Exists(Beside(log, " with 4D2 removed.TXT")))
     End Sub
 
     <Fact>
@@ -120,13 +189,14 @@ Public Class ConverterTests
         Assert.Equal({"1,0B8,false,1,8,00,00,00,00,0C,80,09,00", "2,250,false,2,8,00,00,00,FF,00,00,00,00"}, Rows(Beside(log, " New Bus Numbers.TXT")))
     End Sub
 
-    ''' <summary>Jobs 7, 9, 10, 11 and 13: a cancelled "..." pick leaves no file, so the button that reads it is disabled.</summary>
+    ''' <summary>Jobs 7 to 11 and 13: a cancelled "..." pick leaves no file, so the button that reads it is disabled.</summary>
     <Theory>
     <InlineData("frmSeparateBuses", "btnSelectInputFile_Click", "btnSeparate")>
     <InlineData("frmRemoveID", "btnSelectInputFile_Click", "btnConvert")>
     <InlineData("frmConvertFL2SpecialIDs", "btnSelectInputFile_Click", "btnConvert")>
     <InlineData("frmConvertBuses", "btnSelectInputFile_Click", "btnConvert")>
     <InlineData("frmCompare", "btnCompareFilename2_Click", "btnCompare")>
+    <InlineData("frmPointInTime", "btnSelectFile_Click", "btnFind")>
     Public Sub ACancelledFilePickDisablesTheButtonThatReadsTheFile(formName As String, pick As String, buttonName As String)
         Dim log = NewLog("pick.csv", "1,0B8,false,2,8,00,00,00,00,0C,80,09,00")
         OnUi(Sub()
