@@ -23,13 +23,13 @@ Public Class frmConvertBuses
         End If
     End Sub
 
-    Private Sub btnSeparate_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
+    Private Sub btnConvert_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
 
         Dim myCSVFileParser As TextFieldParser
         Dim nextLine As String = ""
 
-        Dim separateFile As StreamWriter
-        Dim separateFileOpen As Boolean = False
+        Dim convertedFile As StreamWriter
+        Dim convertedFileOpen As Boolean = False
 
 
         btnConvert.Text = "Busy"
@@ -139,16 +139,16 @@ Public Class frmConvertBuses
                                 & Hex(myCAN_Data(myCAN_Counter).can_D6).PadLeft(2, "0") & "," _
                                 & Hex(myCAN_Data(myCAN_Counter).can_D7).PadLeft(2, "0") & vbCrLf
 
-                    If separateFileOpen = False Then
+                    If convertedFileOpen = False Then
                         ' The last four characters are dropped as the extension, so "log.csv"
                         ' becomes "log New Bus Numbers.TXT". The file is opened on the first
                         ' converted row only, so an input with no data rows creates no file.
-                        separateFile = New System.IO.StreamWriter(Mid(inputFile, 1, (inputFile.Length - 4)) & " New Bus Numbers.TXT")
-                        separateFile.Write("Time Stamp,ID,Extended,Bus,LEN,D1,D2,D3,D4,D5,D6,D7,D8" & vbCrLf)
-                        separateFileOpen = True
+                        convertedFile = New System.IO.StreamWriter(Mid(inputFile, 1, (inputFile.Length - 4)) & " New Bus Numbers.TXT")
+                        convertedFile.Write("Time Stamp,ID,Extended,Bus,LEN,D1,D2,D3,D4,D5,D6,D7,D8" & vbCrLf)
+                        convertedFileOpen = True
                     End If
 
-                    separateFile.Write(nextLine)
+                    convertedFile.Write(nextLine)
 
                     myCAN_Counter += 1
                     ' At this count the loop stops, and later rows are not written.
@@ -167,8 +167,8 @@ Public Class frmConvertBuses
             End While
             myCSVFileParser.Close()
 
-            If separateFileOpen = True Then
-                separateFile.Close()
+            If convertedFileOpen = True Then
+                convertedFile.Close()
             End If
             btnConvert.Enabled = True
 

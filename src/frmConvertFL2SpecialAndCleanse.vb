@@ -24,7 +24,7 @@ Public Class frmConvertFL2SpecialAndCleanse
     ''' Converts the whole file in one pass on the UI thread. A malformed row, or one whose fields
     ''' do not convert, is reported and skipped.
     ''' </summary>
-    Private Sub btnSeparate_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
+    Private Sub btnConvert_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
         Dim CANWriter As StreamWriter
         Dim currentRow As String = ""
         Dim boolFirstWrite As Boolean = False

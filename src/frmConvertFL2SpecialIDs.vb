@@ -22,7 +22,7 @@ Public Class frmConvertFL2SpecialIDs
         End If
     End Sub
 
-    Private Sub btnSeparate_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
+    Private Sub btnConvert_Click(sender As Object, e As EventArgs) Handles btnConvert.Click
         Dim logTextString As String = ""
         Dim logHeadingDone As Boolean = False
         btnConvert.Text = "Busy"

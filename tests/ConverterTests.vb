@@ -45,9 +45,9 @@ Public Class ConverterTests
     <Theory>
     <InlineData("frmSeparateBuses", "btnSeparate_Click", "btnSeparate", " bus 2.TXT", 2)>
     <InlineData("frmRemoveID", "btnConvert_Click", "btnConvert", " with 4D2 removed.TXT", 2)>
-    <InlineData("frmConvertFL2SpecialIDs", "btnSeparate_Click", "btnConvert", " FL2 Replaced.TXT", 2)>
-    <InlineData("frmConvertFL2SpecialAndCleanse", "btnSeparate_Click", "btnConvert", " FL2 Optimized.TXT", 2)>
-    <InlineData("frmConvertBuses", "btnSeparate_Click", "btnConvert", " New Bus Numbers.TXT", 3)>
+    <InlineData("frmConvertFL2SpecialIDs", "btnConvert_Click", "btnConvert", " FL2 Replaced.TXT", 2)>
+    <InlineData("frmConvertFL2SpecialAndCleanse", "btnConvert_Click", "btnConvert", " FL2 Optimized.TXT", 2)>
+    <InlineData("frmConvertBuses", "btnConvert_Click", "btnConvert", " New Bus Numbers.TXT", 3)>
     Public Sub ASecondRunWritesOnlyItsOwnRows(formName As String, handler As String, buttonName As String, suffix As String, bus As Integer)
         Dim first = NewLog("first.csv", "1,0B8,false,2,8,11,22,33,44,55,66,77,88")
         Dim second = NewLog("second.csv",
@@ -161,7 +161,7 @@ Public Class ConverterTests
         Dim log = NewLog("keep.csv", SpecialIds)
         OnUi(Sub()
                  SetField(Forms.frmConvertFL2SpecialIDs, "inputFile", log)
-                 Raise(Forms.frmConvertFL2SpecialIDs, "btnSeparate_Click")
+                 Raise(Forms.frmConvertFL2SpecialIDs, "btnConvert_Click")
              End Sub)
         Assert.Equal({"04001A02", "04011A02", "04050102", "04050202", "04050302", "04071A02", "04EC0502",
                       "0496FFF2", "04C0FFF1", "0501FFF2", "0511FFF2", "0B8"}, Ids(Beside(log, " FL2 Replaced.TXT")))
@@ -172,7 +172,7 @@ Public Class ConverterTests
         Dim log = NewLog("cleanse.csv", SpecialIds)
         OnUi(Sub()
                  SetField(Forms.frmConvertFL2SpecialAndCleanse, "inputFile", log)
-                 Raise(Forms.frmConvertFL2SpecialAndCleanse, "btnSeparate_Click")
+                 Raise(Forms.frmConvertFL2SpecialAndCleanse, "btnConvert_Click")
              End Sub)
         Assert.Equal({"04050102", "04050202", "0496FFF2", "04C0FFF1", "0501FFF2", "0511FFF2", "0B8"}, Ids(Beside(log, " FL2 Optimized.TXT")))
     End Sub
@@ -184,7 +184,7 @@ Public Class ConverterTests
             "2,250,false,1,8,00,00,00,FF,00,00,00,00")
         OnUi(Sub()
                  SetField(Forms.frmConvertBuses, "inputFile", log)
-                 Raise(Forms.frmConvertBuses, "btnSeparate_Click")
+                 Raise(Forms.frmConvertBuses, "btnConvert_Click")
              End Sub)
         Assert.Equal({"1,0B8,false,1,8,00,00,00,00,0C,80,09,00", "2,250,false,2,8,00,00,00,FF,00,00,00,00"}, Rows(Beside(log, " New Bus Numbers.TXT")))
     End Sub
