@@ -515,8 +515,8 @@ Public Class frmAnalysis
                     ' rather than an exception. Reading stops at 10,000,000 rows, so myCAN_Data
                     ' must hold at least that many entries.
                     GlobalVariables.myCAN_Counter += 1 'NEXT CAN MESSAGE, INCREMENT
-                    If GlobalVariables.myCAN_Counter >= 10000000 Then
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16, "DATA ERROR")
+                    If GlobalVariables.myCAN_Counter >= maxCanData Then
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical, "DATA ERROR")
                         Exit While
                     End If
 

@@ -207,7 +207,7 @@ Public Class frmCompare
                     If lineCount Mod 20 = 0 Then Application.DoEvents()
 
                     If FoundAtPosition >= 10000000 Then
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16 + 0, "DATA ERROR")
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical, "DATA ERROR")
                         Exit Do
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
@@ -426,8 +426,8 @@ Public Class frmCompare
         CompareAndFormatData(myAnalysisResults1(Position1).D6, Position1, myAnalysisResults2(Position2).D6, Position2)
         CompareAndFormatData(myAnalysisResults1(Position1).D7, Position1, myAnalysisResults2(Position2).D7, Position2)
 
-        rtxtCompareFilename1.AppendText(Chr(13) & Chr(10))
-        rtxtCompareFilename2.AppendText(Chr(13) & Chr(10))
+        rtxtCompareFilename1.AppendText(vbCrLf)
+        rtxtCompareFilename2.AppendText(vbCrLf)
 
         Application.DoEvents()
 
@@ -532,7 +532,7 @@ Public Class frmCompare
             temp = temp & "|"
             temp = temp + PharseValue(array(position).D7, False, 0, 0)
             temp = temp & "|"
-            temp = temp & Chr(13) & Chr(10)
+            temp = temp & vbCrLf
         Next
         myTextbox.Text = temp
 
@@ -686,7 +686,7 @@ Public Class frmCompare
                             For index = 1 To currentLine.Length - 1
                                 myStreamWriter.Write("," & currentLine(index))
                             Next
-                            myStreamWriter.Write(Chr(13) & Chr(10))
+                            myStreamWriter.Write(vbCrLf)
                             'ignore 1st line
                             currentLine = MyFileReader1.ReadFields()
                             If currentLine Is Nothing Then Exit Do
@@ -713,7 +713,7 @@ Public Class frmCompare
                                     For index = 1 To currentLine.Length - 1
                                         myStreamWriter.Write("," & currentLine(index))
                                     Next
-                                    myStreamWriter.Write(Chr(13) & Chr(10))
+                                    myStreamWriter.Write(vbCrLf)
                                     Exit For
                                 End If
                             End If

@@ -152,8 +152,8 @@ Public Class frmConvertBuses
 
                     myCAN_Counter += 1
                     ' At this count the loop stops, and later rows are not written.
-                    If myCAN_Counter >= 10000000 Then
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16 + 0, "DATA ERROR")
+                    If myCAN_Counter >= maxCanData Then
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical, "DATA ERROR")
                         Exit While
                     End If
                 Catch ex As MalformedLineException

@@ -185,8 +185,8 @@ GetNext:
                         myCAN_Counter += 1
                         ' Stops reading at ten million written records. The file written so far is
                         ' still closed below.
-                        If myCAN_Counter >= 10000000 Then
-                            MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16 + 0, "DATA ERROR")
+                        If myCAN_Counter >= maxCanData Then
+                            MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical, "DATA ERROR")
                             Exit Do
                         End If
                     End If

@@ -160,7 +160,7 @@ Public Class frmConvertFL2SpecialIDs
                     myCAN_Counter += 1
 
                     ' Reading stops at 10,000,000 rows, so the rest of the input is not converted.
-                    If myCAN_Counter >= 10000000 Then
+                    If myCAN_Counter >= maxCanData Then
                         MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "DATA ERROR")
                         Exit Do
                     End If

@@ -193,8 +193,8 @@ Public Class frmRemoveID
                     myCAN_Counter = myCAN_Counter + 1
 
                     ' Reading stops after 10,000,000 stored rows. Later rows go to neither file.
-                    If myCAN_Counter >= 10000000 Then
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", 16 + 0, "DATA ERROR")
+                    If myCAN_Counter >= maxCanData Then
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical, "DATA ERROR")
                         Exit While
 
                     End If

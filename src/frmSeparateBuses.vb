@@ -25,7 +25,6 @@ Public Class frmSeparateBuses
 
     Private Sub btnSeparate_Click(sender As Object, e As EventArgs) Handles btnSeparate.Click
         Dim myLine As String = ""
-        Dim buffer As String
         Dim currentReader As Microsoft.VisualBasic.FileIO.TextFieldParser
         Dim Bus0 As StreamWriter
         Dim Bus0Exists As Boolean = False
@@ -186,10 +185,8 @@ Public Class frmSeparateBuses
 
                     ' Reading stops at 10,000,000 records, and any records after that are not
                     ' written.
-                    If myCAN_Counter >= 10000000 Then
-                        ' 16 Or 0 is the critical icon with an OK button only.
-                        buffer = 16 Or 0
-                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", buffer, "DATA ERROR")
+                    If myCAN_Counter >= maxCanData Then
+                        MsgBox("**** TOO MUCH DATA, INCREASE BUFFER SIZE ****", MsgBoxStyle.Critical, "DATA ERROR")
                         Exit Do
                     End If
 
