@@ -50,7 +50,7 @@ Public Module GlobalVariables
         fd.RestoreDirectory = True
         '''' --- If User Select --- )
         If fd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            OpenFile = "" & fd.FileName
+            OpenFile = fd.FileName
         Else
             OpenFile = "ERROR"
         End If

@@ -10,7 +10,7 @@ Module HS_0x4C0
         ' rounded to even 4118, then 2559 miles.
         imiles = CType((myCAN_Data(myCAN_Counter).can_D5 * 65536) + (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7 + 22.5, Integer)
         imiles = CType(imiles * 0.621371, Integer)
-        frmAnalysis.valODOMiles.Text = Int(imiles) & " miles"
+        frmAnalysis.valODOMiles.Text = imiles & " miles"
 
         ' D5-D7 carry the reading, so only D0-D4 are checked.
         If myCAN_Data(myCAN_Counter).can_D0 <> "&H00" Or

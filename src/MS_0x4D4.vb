@@ -10,22 +10,22 @@ Module MS_0x4D4
 
         ' A D6:D7 value of 16384 skips the gauge, the warning and the byte checks; only the
         ' distance above is shown.
-        If (CInt((myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7) = 16384) Then
+        If (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7 = 16384 Then
             'this data can be ignored
         Else
             ' D6:D7 is accepted from 0x4C1D to 0x4D4A; outside that range the frame is logged and
             ' the gauge keeps its last value.
             myIntTemp = &H4C1D
-            If (CInt((myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7) < myIntTemp) Then
+            If (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7 < myIntTemp Then
                 AddUnexpectedData()
                 Application.DoEvents() 'YIELD COMPORT HANDLER.
 
-            ElseIf (CInt((myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7) > &H4D4A) Then
+            ElseIf (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7 > &H4D4A Then
                 AddUnexpectedData()
                 Application.DoEvents() 'YIELD COMPORT HANDLER.
 
             Else
-                Dim fuelRemaining As Integer = CInt(((myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7))
+                Dim fuelRemaining As Integer = (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7
                 fuelRemaining = fuelRemaining - myIntTemp
                 ' Percent of a 300-count span above 0x4C1D. For example, 0x4CB3 (19635) gives
                 ' 150/300*100 = 50.
@@ -35,7 +35,7 @@ Module MS_0x4D4
                     fuelRemaining = 100
                 End If
 
-                frmAnalysis.pbrFuelGauge.Value = Int(fuelRemaining)
+                frmAnalysis.pbrFuelGauge.Value = fuelRemaining
 
                 'if D3 = 0x80 (10000000) then have low fuel level
                 If myCAN_Data(myCAN_Counter).can_D3 = "&H00" Then

@@ -116,19 +116,18 @@ Public Module MS_NewIdCheck
         msgToAdd = msgToAdd & myCAN_Data(myCAN_Counter).can_RTR & " "
         msgToAdd = msgToAdd & myCAN_Data(myCAN_Counter).can_IDE & " "
         ' DLC is not padded, so it takes one character for values 0..15.
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_DLC).ToString & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_DLC) & " "
         ' Each data byte is padded to two hex digits. For example, 5 becomes "05".
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D0).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D1).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D2).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D3).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D4).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D5).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D6).ToString.PadLeft(2, "0") & " "
-        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D7).ToString.PadLeft(2, "0") & vbCrLf
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D0).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D1).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D2).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D3).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D4).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D5).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D6).PadLeft(2, "0") & " "
+        msgToAdd = msgToAdd & Hex(myCAN_Data(myCAN_Counter).can_D7).PadLeft(2, "0") & vbCrLf
 
         frmAnalysis.txtUnexpectedDataChanges.AppendText(msgToAdd)
-        msgToAdd = Nothing
     End Sub
 
 End Module

@@ -89,7 +89,7 @@ Public Class frmAnalysis
                         'SPLIT LINE INTO VARIABLES
                         Select Case fieldCounter
                             Case 0
-                                GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_us = currentField.ToString
+                                GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_us = currentField
                                 ' can_us is divided by 1000 into whole milliseconds with CInt
                                 ' rounding. Example: "1234567" becomes 1235. Results above
                                 ' Int32.MaxValue throw OverflowException.
@@ -99,7 +99,7 @@ Public Class frmAnalysis
                                 ' seeds it.
                                 If LastMessageTimeStamp = 0 Then LastMessageTimeStamp = CurrentMessageTimeStamp
                             Case 1
-                                GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_ID = currentField.ToString
+                                GlobalVariables.myCAN_Data(GlobalVariables.myCAN_Counter).can_ID = currentField
                             Case 2
                                 ' Only lowercase "false" and "true" are mapped. Other text must
                                 ' already be a number for CByte.
@@ -510,7 +510,7 @@ Public Class frmAnalysis
                     End If
                     'END OF MESSAGE FILTER
 
-                    valProcessing.Text = Format((CInt(GlobalVariables.myCAN_Counter) / (sw.ElapsedMilliseconds / 1000)), "####0.0 lines/second")
+                    valProcessing.Text = Format((GlobalVariables.myCAN_Counter / (sw.ElapsedMilliseconds / 1000)), "####0.0 lines/second")
                     ' The rate uses floating division, so zero elapsed time gives infinity or NaN
                     ' rather than an exception. Reading stops at 10,000,000 rows, so myCAN_Data
                     ' must hold at least that many entries.
@@ -558,7 +558,7 @@ Public Class frmAnalysis
 
             myScreenUpdateText = ""
 
-            valProcessing.Text = Format((CInt(GlobalVariables.myCAN_Counter) / (sw.ElapsedMilliseconds / 1000)), "####0.0 lines/second")
+            valProcessing.Text = Format((GlobalVariables.myCAN_Counter / (sw.ElapsedMilliseconds / 1000)), "####0.0 lines/second")
             System.Windows.Forms.Application.DoEvents() 'ALLOW SCREEN INTERACTION HERE
             sw.Stop()
             MyReader.Close()
@@ -641,7 +641,7 @@ Public Class frmAnalysis
         txtScroller.AppendText(myScreenUpdateText)
         myScreenUpdateText = ""
 
-        valProcessing.Text = Format((CInt(GlobalVariables.myCAN_Counter) / (sw.ElapsedMilliseconds / 1000)), "####0.0 lines/second")
+        valProcessing.Text = Format((GlobalVariables.myCAN_Counter / (sw.ElapsedMilliseconds / 1000)), "####0.0 lines/second")
         System.Windows.Forms.Application.DoEvents() 'ALLOW SCREEN INTERACTION HERE
         sw.Stop()
         If MyReader IsNot Nothing Then MyReader.Close()

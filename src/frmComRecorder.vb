@@ -73,11 +73,11 @@ Public Class frmComRecorder
             For Each chr As Char In Incoming
                 index1 += 1
                 ' index1 counts from 1, so these are zero-based positions 14 to 18.
-                If (index1 = 15) And (chr.ToString() = "f") Then
+                If (index1 = 15) And (chr = "f") Then
                     OutFormatOK += 1
-                ElseIf (index1 = 16) And (chr.ToString() = "a") Then
+                ElseIf (index1 = 16) And (chr = "a") Then
                     OutFormatOK += 1
-                ElseIf (index1 = 17) And (chr.ToString() = "l") Then
+                ElseIf (index1 = 17) And (chr = "l") Then
                     OutFormatOK += 1
                 ElseIf (index1 = 18) And (chr = "s") Then
                     OutFormatOK += 1
@@ -139,7 +139,7 @@ Public Class frmComRecorder
                         ' example, 4500 CAN0 messages in a second give Int(99.9) = 99, and about 1126
                         ' CAN1 messages give 99.
                         pbCan0.Value = Math.Min(100, Int(0.0222000000222 * CAN0count))
-                        pbCan1.Value = Math.Min(100, Int(0.08880000206016005 * CAN1count))
+                        pbCan1.Value = Math.Min(100, Int(0.0888 * CAN1count))
                         ' Counts are reset each second, so the bars show messages per second.
                         CAN0count = 0
                         CAN1count = 0
@@ -160,7 +160,7 @@ Public Class frmComRecorder
 
             ' Toggles recordingStatus back to False. This runs after the message box closes, so
             ' the label is reset to "Stopped" in black on white.
-            btnRecord_Click(file, EventArgs.Empty)
+            btnRecord_Click(Me, EventArgs.Empty)
             Exit Sub
         End If
         CloseComPort()

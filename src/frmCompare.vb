@@ -75,7 +75,6 @@ Public Class frmCompare
 
                     temp = ""
                     element = 0
-                    element = 0
                     'find ID and Bus values
                     For Each temp In currentLine
                         If element = 1 Then myID = temp
@@ -155,7 +154,7 @@ Public Class frmCompare
 
                         Select Case element
                             Case 0
-                                array(FoundAtPosition).ms = temp.ToString
+                                array(FoundAtPosition).ms = temp
 
                             Case 1
                                 array(FoundAtPosition).ID = myID

@@ -65,7 +65,7 @@ Public Class frmConvertBuses
                                     .can_us = Convert.ToInt64(tString).ToString
                                 End With
                             Case 1 'Identifier
-                                myCAN_Data(myCAN_Counter).can_ID = tString.ToString
+                                myCAN_Data(myCAN_Counter).can_ID = tString
                             Case 2 'Remote Request
                                 If tString = "false" Then
                                     tString = 0

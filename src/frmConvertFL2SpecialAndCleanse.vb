@@ -60,7 +60,7 @@ Public Class frmConvertFL2SpecialAndCleanse
                                 ' The timestamp must parse as an integer. It is stored as text.
                                 myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(currentField).ToString
                             Case 1
-                                myCAN_Data(myCAN_Counter).can_ID = currentField.ToString
+                                myCAN_Data(myCAN_Counter).can_ID = currentField
                             Case 2
                                 ' The text flags "false" and "true" become 0 and 1 so that CByte
                                 ' can take them.

@@ -64,7 +64,7 @@ Public Class frmConvertFL2SpecialIDs
                                 ' becomes "123".
                                 myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(currentField).ToString
                             Case 1
-                                myCAN_Data(myCAN_Counter).can_ID = currentField.ToString 'could be hex or decimal
+                                myCAN_Data(myCAN_Counter).can_ID = currentField 'could be hex or decimal
                             Case 2
                                 ' Only lowercase "false" and "true" are mapped to 0 and 1.
                                 If currentField = "false" Then currentField = 0

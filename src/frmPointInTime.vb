@@ -91,7 +91,6 @@ Public Class frmPointInTime
 
                     packetBuilder = ""
                     fieldCounter = 0
-                    fieldCounter = 0
 
                     finalCheckMSD2 = ""
                     final_4D2_0x493F5 = ""

@@ -93,7 +93,7 @@ Public Class frmRemoveID
                                     .can_us = Convert.ToInt64(currentField).ToString
                                 End With
                             Case 1
-                                myCAN_Data(myCAN_Counter).can_ID = currentField.ToString
+                                myCAN_Data(myCAN_Counter).can_ID = currentField
                             Case 2
                                 If currentField = "false" Then
                                     currentField = 0
@@ -144,7 +144,6 @@ Public Class frmRemoveID
                     Dim currentBit As String = ""
 
                     myFileOutputText = ""
-                    currentBit = ""
                     If myCAN_Data(myCAN_Counter).can_RTR = 0 Then
                         currentBit = "false"
                     Else

@@ -61,52 +61,50 @@ Public Class frmSeparateBuses
                     If currentfields Is Nothing Then Exit Do
                     ' The slot is cleared first, so a byte that the row leaves empty is written as 00.
                     myCAN_Data(myCAN_Counter) = Nothing
-                    Dim BytesLine As String = ""
                     Dim currentIndex As Integer = 0
 
                     'Decode Line into Can Data Structure
                     For Each currentfield In currentfields
-                        BytesLine = currentfield
                         Select Case currentIndex
                             Case 0
-                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(BytesLine).ToString
+                                myCAN_Data(myCAN_Counter).can_us = Convert.ToInt64(currentfield).ToString
                             Case 1
-                                myCAN_Data(myCAN_Counter).can_ID = BytesLine.ToString
+                                myCAN_Data(myCAN_Counter).can_ID = currentfield
                             Case 2
                                 ' RTR is stored as 0 or 1 and turned back into "false" or "true"
                                 ' when the line is rebuilt.
-                                If BytesLine = "false" Then BytesLine = 0
-                                If BytesLine = "true" Then BytesLine = 1
-                                myCAN_Data(myCAN_Counter).can_RTR = BytesLine
+                                If currentfield = "false" Then currentfield = 0
+                                If currentfield = "true" Then currentfield = 1
+                                myCAN_Data(myCAN_Counter).can_RTR = currentfield
                             Case 3
-                                myCAN_Data(myCAN_Counter).can_IDE = BytesLine
+                                myCAN_Data(myCAN_Counter).can_IDE = currentfield
                             Case 4
-                                myCAN_Data(myCAN_Counter).can_DLC = BytesLine
+                                myCAN_Data(myCAN_Counter).can_DLC = currentfield
                             Case 5
                                 ' Data bytes are hex text, for example "1F" becomes 31.
-                                myCAN_Data(myCAN_Counter).can_D0 = Convert.ToUInt16(BytesLine, 16)
+                                myCAN_Data(myCAN_Counter).can_D0 = Convert.ToUInt16(currentfield, 16)
                             Case 6
                                 ' An empty byte field leaves the cleared slot's 0.
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D1 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D1 = Convert.ToUInt16(currentfield, 16)
                             Case 7
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D2 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D2 = Convert.ToUInt16(currentfield, 16)
                             Case 8
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D3 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D3 = Convert.ToUInt16(currentfield, 16)
                             Case 9
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D4 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D4 = Convert.ToUInt16(currentfield, 16)
                             Case 10
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D5 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D5 = Convert.ToUInt16(currentfield, 16)
                             Case 11
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D6 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D6 = Convert.ToUInt16(currentfield, 16)
                             Case 12
-                                If BytesLine = "" Then Exit Select
-                                myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(BytesLine, 16)
+                                If currentfield = "" Then Exit Select
+                                myCAN_Data(myCAN_Counter).can_D7 = Convert.ToUInt16(currentfield, 16)
                             Case Else
                                 ' Fields past index 12, such as the empty one after a trailing
                                 ' comma, are ignored.
