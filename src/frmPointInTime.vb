@@ -48,26 +48,26 @@ Public Class frmPointInTime
             Dim currentFields As String()
 
             Dim fieldCounter As Integer
-            Dim packetBuilder As String
+            Dim fieldValue As String
             Dim counter As Integer = 0
             Const frequencyOfScreenUpdate = 20
 
-            Dim finalCheckMSD2 As String
-            Dim final_4D2_0x493F5 As String
-            Dim frameInfo_DLC As String
+            Dim timeStamp As String
+            Dim frameID As String
+            Dim frameExtended As String
 
             ' These three bytes are compared against hour, minutes and seconds.
-            Dim byte_5DLC As Byte
-            Dim byte_6DLC As Byte
-            Dim byte_7DLC As Byte
+            Dim byte_D5 As Byte
+            Dim byte_D6 As Byte
+            Dim byte_D7 As Byte
 
-            Dim byte_0 As Byte
-            Dim byte_1 As Byte
-            Dim byte_2 As Byte
-            Dim byte_3 As Byte
-            Dim byte_4 As Byte
-            Dim byte_5 As Byte
-            Dim byte_6 As Byte
+            Dim frameBus As Byte
+            Dim frameDLC As Byte
+            Dim byte_D0 As Byte
+            Dim byte_D1 As Byte
+            Dim byte_D2 As Byte
+            Dim byte_D3 As Byte
+            Dim byte_D4 As Byte
 
             ' Clear the previous result so a second search starts from an empty selection.
             currentStart = 0
@@ -89,82 +89,82 @@ Public Class frmPointInTime
                     End If
                     If currentFields Is Nothing Then Exit While
 
-                    packetBuilder = ""
+                    fieldValue = ""
                     fieldCounter = 0
 
-                    finalCheckMSD2 = ""
-                    final_4D2_0x493F5 = ""
-                    frameInfo_DLC = ""
+                    timeStamp = ""
+                    frameID = ""
+                    frameExtended = ""
 
                     For Each currentField In currentFields
-                        packetBuilder = currentField
+                        fieldValue = currentField
                         ' An empty byte field of a short frame reads as 0.
-                        If packetBuilder = "" Then packetBuilder = "0"
+                        If fieldValue = "" Then fieldValue = "0"
                         If fieldCounter = 0 Then
-                            finalCheckMSD2 = packetBuilder
+                            timeStamp = fieldValue
                         End If
 
                         If fieldCounter = 1 Then
-                            final_4D2_0x493F5 = packetBuilder
+                            frameID = fieldValue
                         End If
 
                         If fieldCounter = 2 Then
-                            frameInfo_DLC = packetBuilder
+                            frameExtended = fieldValue
                         End If
 
                         If fieldCounter = 3 Then
                             ' Fields 3 and 4 are parsed as decimal; fields 5 to 12 as hexadecimal.
                             ' Only MalformedLineException is caught, so a failed conversion ends
                             ' the search with an exception.
-                            byte_0 = Convert.ToInt32(packetBuilder)
+                            frameBus = Convert.ToInt32(fieldValue)
                         End If
 
                         'Get DLC for the current row of data
                         If fieldCounter = 4 Then
-                            byte_1 = System.Convert.ToInt32(packetBuilder)
+                            frameDLC = System.Convert.ToInt32(fieldValue)
                         End If
 
                         If fieldCounter = 5 Then
-                            byte_2 = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D0 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 6 Then
-                            byte_3 = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D1 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 7 Then
-                            byte_4 = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D2 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 8 Then
-                            byte_5 = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D3 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 9 Then
-                            byte_6 = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D4 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 10 Then
-                            byte_5DLC = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D5 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 11 Then
-                            byte_6DLC = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D6 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         If fieldCounter = 12 Then
-                            byte_7DLC = System.Convert.ToInt32(packetBuilder, 16)
+                            byte_D7 = System.Convert.ToInt32(fieldValue, 16)
                         End If
 
                         fieldCounter = fieldCounter + 1
                     Next
 
                     ' The ID is compared as text, so it must read exactly "4D2".
-                    If final_4D2_0x493F5 = "4D2" Then
+                    If frameID = "4D2" Then
                         ' Then check if the 4D2 time matches the requested date and time
-                        If byte_0 = 2 And byte_4 = dateYear_0x04D2_D2 And byte_5 = dateMonth_0x04D2_D3 _
-                            And byte_6 = dateDay_0x04D2_D4 And byte_5DLC = timeHour_0x04D2_D5 _
-                            And byte_6DLC = timeMinutes_0x04D2_D6 And byte_7DLC = timeSeconds_0x04D2_D7 _
+                        If frameBus = 2 And byte_D2 = dateYear_0x04D2_D2 And byte_D3 = dateMonth_0x04D2_D3 _
+                            And byte_D4 = dateDay_0x04D2_D4 And byte_D5 = timeHour_0x04D2_D5 _
+                            And byte_D6 = timeMinutes_0x04D2_D6 And byte_D7 = timeSeconds_0x04D2_D7 _
                         Then
                             ' Only the first matching frame records the start; later matching
                             ' frames leave it unchanged.
@@ -178,14 +178,14 @@ Public Class frmPointInTime
                                 currentFinish = counter
                                 ' The closing frame is written here because Exit While skips the
                                 ' general append below.
-                                myScreenUpdateText &= finalCheckMSD2 & "," & final_4D2_0x493F5.PadLeft(3, "0") & "," & frameInfo_DLC _
-                                        & "," & byte_0 _
-                                        & "," & Hex(byte_1) _
-                                        & "," & Hex(byte_2).PadLeft(2, "0") & "," & Hex(byte_3).PadLeft(2, "0") _
-                                        & "," & Hex(byte_4).PadLeft(2, "0") & "," & Hex(byte_5).PadLeft(2, "0") _
-                                        & "," & Hex(byte_6).PadLeft(2, "0") _
-                                        & "," & Hex(byte_5DLC).PadLeft(2, "0") & "," & Hex(byte_6DLC).PadLeft(2, "0") _
-                                        & "," & Hex(byte_7DLC).PadLeft(2, "0") & vbNewLine
+                                myScreenUpdateText &= timeStamp & "," & frameID.PadLeft(3, "0") & "," & frameExtended _
+                                        & "," & frameBus _
+                                        & "," & Hex(frameDLC) _
+                                        & "," & Hex(byte_D0).PadLeft(2, "0") & "," & Hex(byte_D1).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D2).PadLeft(2, "0") & "," & Hex(byte_D3).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D4).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D5).PadLeft(2, "0") & "," & Hex(byte_D6).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D7).PadLeft(2, "0") & vbNewLine
 
                                 ' Stop after the first run; any later matching run in the file is
                                 ' ignored.
@@ -197,14 +197,14 @@ Public Class frmPointInTime
                     ' Every row while the run is open is kept, whatever its ID, including the
                     ' matching frame that opened it.
                     If splitDateTime = True Then
-                        myScreenUpdateText &= finalCheckMSD2 & "," & final_4D2_0x493F5.PadLeft(3, "0") & "," & frameInfo_DLC _
-                                        & "," & byte_0 _
-                                        & "," & Hex(byte_1) _
-                                        & "," & Hex(byte_2).PadLeft(2, "0") & "," & Hex(byte_3).PadLeft(2, "0") _
-                                        & "," & Hex(byte_4).PadLeft(2, "0") & "," & Hex(byte_5).PadLeft(2, "0") _
-                                        & "," & Hex(byte_6).PadLeft(2, "0") _
-                                        & "," & Hex(byte_5DLC).PadLeft(2, "0") & "," & Hex(byte_6DLC).PadLeft(2, "0") _
-                                        & "," & Hex(byte_7DLC).PadLeft(2, "0") & vbNewLine
+                        myScreenUpdateText &= timeStamp & "," & frameID.PadLeft(3, "0") & "," & frameExtended _
+                                        & "," & frameBus _
+                                        & "," & Hex(frameDLC) _
+                                        & "," & Hex(byte_D0).PadLeft(2, "0") & "," & Hex(byte_D1).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D2).PadLeft(2, "0") & "," & Hex(byte_D3).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D4).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D5).PadLeft(2, "0") & "," & Hex(byte_D6).PadLeft(2, "0") _
+                                        & "," & Hex(byte_D7).PadLeft(2, "0") & vbNewLine
 
                         ' Screen update every X message performance hit
                         If counter Mod frequencyOfScreenUpdate = 0 Then
