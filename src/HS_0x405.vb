@@ -8,16 +8,16 @@ Module HS_0x405
         '' --- CAR AGE: Two Values
         If myCAN_Data(myCAN_Counter).can_D0 = "&H01" Then
             Dim carAge As UInt32 = 0
-            Dim carAge8 As UInt64 = 0
-            Dim carAge16 As UInt64 = 0
-            Dim carAge24 As UInt64 = 0
+            Dim carAgeD3 As UInt64 = 0
+            Dim carAgeD4 As UInt64 = 0
+            Dim carAgeD5 As UInt64 = 0
             ' Each byte's share is divided by 10 and rounded on its own before summing; e.g. D4 =
             ' &H01, D5 = &H0A gives 26 + 1 = 27 seconds.
-            Dim carAge32 As UInt64 = CType(myCAN_Data(myCAN_Counter).can_D2 * 65536 / 10, UInt64) * 256
-            carAge8 = CType(myCAN_Data(myCAN_Counter).can_D3 * 65536 / 10, UInt64)
-            carAge16 = CType(myCAN_Data(myCAN_Counter).can_D4 * 256 / 10, UInt64)
-            carAge24 = CType(myCAN_Data(myCAN_Counter).can_D5 / 10, UInt64)
-            carAge = carAge32 + carAge8 + carAge16 + carAge24
+            Dim carAgeD2 As UInt64 = CType(myCAN_Data(myCAN_Counter).can_D2 * 65536 / 10, UInt64) * 256
+            carAgeD3 = CType(myCAN_Data(myCAN_Counter).can_D3 * 65536 / 10, UInt64)
+            carAgeD4 = CType(myCAN_Data(myCAN_Counter).can_D4 * 256 / 10, UInt64)
+            carAgeD5 = CType(myCAN_Data(myCAN_Counter).can_D5 / 10, UInt64)
+            carAge = carAgeD2 + carAgeD3 + carAgeD4 + carAgeD5
             frmAnalysis.valCarAge.Text = carAge & " Seconds"
             ' And binds tighter than Or: flags when D1 isn't &H67, D6 is neither listed value, or
             ' D7 is neither listed value.

@@ -16,16 +16,16 @@ Module MS_0x405
 
         If myCAN_Data(myCAN_Counter).can_D0 = "&H01" Then
             Dim carAge As UInt32 = 0
-            Dim carAge8 As UInt64 = 0
-            Dim carAge16 As UInt64 = 0
-            Dim carAge24 As UInt64 = 0
+            Dim carAgeD3 As UInt64 = 0
+            Dim carAgeD4 As UInt64 = 0
+            Dim carAgeD5 As UInt64 = 0
             ' Same per-byte divide-by-10 sum as the HS handler, but shown as battery age and
             ' checked against different D6/D7 values.
-            Dim carAge32 As UInt64 = CType(myCAN_Data(myCAN_Counter).can_D2 * 65536 / 10, UInt64) * 256
-            carAge8 = CType(myCAN_Data(myCAN_Counter).can_D3 * 65536 / 10, UInt64)
-            carAge16 = CType(myCAN_Data(myCAN_Counter).can_D4 * 256 / 10, UInt64)
-            carAge24 = CType(myCAN_Data(myCAN_Counter).can_D5 / 10, UInt64)
-            carAge = carAge32 + carAge8 + carAge16 + carAge24
+            Dim carAgeD2 As UInt64 = CType(myCAN_Data(myCAN_Counter).can_D2 * 65536 / 10, UInt64) * 256
+            carAgeD3 = CType(myCAN_Data(myCAN_Counter).can_D3 * 65536 / 10, UInt64)
+            carAgeD4 = CType(myCAN_Data(myCAN_Counter).can_D4 * 256 / 10, UInt64)
+            carAgeD5 = CType(myCAN_Data(myCAN_Counter).can_D5 / 10, UInt64)
+            carAge = carAgeD2 + carAgeD3 + carAgeD4 + carAgeD5
             frmAnalysis.valBatteryAge.Text = carAge & " Seconds"
             If myCAN_Data(myCAN_Counter).can_D1 <> "&H67" Or
                 myCAN_Data(myCAN_Counter).can_D6 <> "&H60" And myCAN_Data(myCAN_Counter).can_D6 <> "&H9F" Or

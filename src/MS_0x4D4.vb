@@ -2,7 +2,7 @@ Module MS_0x4D4
 
     Public Sub MS_0x4D4_Handler()
 
-        Dim myIntTemp As UInt16
+        Dim fuelEmpty As UInt16
 
         ' D0:D1 is a 16-bit value divided by 1.609 and rounded to one place. For example, 300
         ' gives 186.5.
@@ -15,8 +15,8 @@ Module MS_0x4D4
         Else
             ' D6:D7 is accepted from 0x4C1D to 0x4D4A; outside that range the frame is logged and
             ' the gauge keeps its last value.
-            myIntTemp = &H4C1D
-            If (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7 < myIntTemp Then
+            fuelEmpty = &H4C1D
+            If (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7 < fuelEmpty Then
                 AddUnexpectedData()
                 Application.DoEvents() 'YIELD COMPORT HANDLER.
 
@@ -26,7 +26,7 @@ Module MS_0x4D4
 
             Else
                 Dim fuelRemaining As Integer = (myCAN_Data(myCAN_Counter).can_D6 * 256) + myCAN_Data(myCAN_Counter).can_D7
-                fuelRemaining = fuelRemaining - myIntTemp
+                fuelRemaining = fuelRemaining - fuelEmpty
                 ' Percent of a 300-count span above 0x4C1D. For example, 0x4CB3 (19635) gives
                 ' 150/300*100 = 50.
                 fuelRemaining = CInt(fuelRemaining / 300 * 100)

@@ -6,7 +6,7 @@ Public Module MS_NewIdCheck
     ''' </summary>
     Public Function IsNewMSID() As Boolean
 
-        Dim knownID As Boolean
+        Dim newID As Boolean
 
         ' IDs are matched as exact strings, so they must be three characters with leading zeros as
         ' written here, such as "0B8". And binds tighter than Or, so the byte ranges apply only to
@@ -93,12 +93,12 @@ Public Module MS_NewIdCheck
            myCAN_Data(myCAN_Counter).can_ID = "999" Then
 
             ' A listed ID sets False, so listed frames are reported as not new.
-            knownID = False
+            newID = False
         Else
-            knownID = True
+            newID = True
         End If
 
-        IsNewMSID = knownID
+        IsNewMSID = newID
 
     End Function
 
