@@ -24,7 +24,7 @@ Public Class frmAnalysis
     ''' px above the 14 px bar and run 18 px. Drawing through CreateGraphics is not retained, so any
     ''' repaint of that area erases the ticks.
     ''' </summary>
-    Public Sub Form1_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Public Sub frmAnalysis_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         'PAINT LINES IN FUEL GAUGE (called when form is visible)
         Dim formGraphics As Graphics = Me.CreateGraphics()
         Dim myPen As Pen = New Pen(Drawing.Color.Black, 2)
@@ -43,7 +43,7 @@ Public Class frmAnalysis
 
     End Sub 'PAINT LINES IN FUEL GAUGE
 
-    Private Sub Form1_ReadFile()
+    Private Sub frmAnalysis_ReadFile()
         GlobalVariables.myCAN_Counter = 0
         ' This records the pacing mode at start so a later toggle can be detected.
         Dim lastMessageWasRealTime As Boolean = chkRealTime.Checked
@@ -218,15 +218,15 @@ Public Class frmAnalysis
                     End If
 
                     'CHECK WHICH BUS IS SHOWING
-                    Dim BusID As String
-                    Dim BusIDH As Byte
+                    Dim CanID As String
+                    Dim BusNumber As Byte
                     ' This is a second pass over the same row to pick up field 1 (ID) and field 3
                     ' (bus). It exits at field 3.
                     fieldCounter = 0
                     For Each currentField In currentRow
-                        If fieldCounter = 1 Then BusID = currentField
+                        If fieldCounter = 1 Then CanID = currentField
                         If fieldCounter = 3 Then
-                            BusIDH = CByte(currentField)
+                            BusNumber = CByte(currentField)
                             Exit For
                         End If
                         fieldCounter += 1
@@ -235,11 +235,11 @@ Public Class frmAnalysis
                     ' Field 3 (stored as can_IDE) selects the bus: 1 is high speed, 2 is MS. Any
                     ' other value skips decoding. IDs such as 405 and 4C0 appear on both buses and
                     ' decode differently.
-                    If BusIDH = 1 Then 'High Speed
+                    If BusNumber = 1 Then 'High Speed
 
                         ' IDs match as the exact raw text of field 1, with no padding or case
                         ' change. "0B8" needs its leading zero, and lowercase hex will not match.
-                        Select Case BusID
+                        Select Case CanID
                             Case "250"
                                 'Brake Stalk (DRIVERS SIDE) - BRAKE APPEARS TO BE ??? LAGGING
                                 Dim valHundred As Byte
@@ -356,7 +356,7 @@ Public Class frmAnalysis
                     End If
 
                     'MS CAN, LOW SPEED DATA
-                    If BusIDH = 2 Then
+                    If BusNumber = 2 Then
                         ' The new-ID check runs for every MS row before decoding.
                         If MS_NewIdCheck.IsNewMSID() Then
                             MS_NewIdCheck.AddUnexpectedData()
@@ -365,7 +365,7 @@ Public Class frmAnalysis
 
                         ' Several handlers in this block receive currentField. It still holds
                         ' field 3 (the bus number), because the For Each above exits there.
-                        Select Case BusID
+                        Select Case CanID
                             Case "010"
                                 ''ENGINE_MIL_STATUS
                                 '' VV VV                S                 REL      MIL
@@ -603,7 +603,7 @@ Public Class frmAnalysis
             picPlayButton.Capture = False
             ' This runs on the UI thread until the file ends. Pause, Step and Stop reach the form
             ' only through the DoEvents calls inside it.
-            Form1_ReadFile()
+            frmAnalysis_ReadFile()
             Exit Sub
         End If
     End Sub

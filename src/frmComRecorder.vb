@@ -55,12 +55,12 @@ Public Class frmComRecorder
     End Sub
 
     ''' <summary>
-    ''' Three lines are checked. dataCorruption ends True if any of them has "false" at characters
+    ''' Three lines are checked. formatOK ends True if any of them has "false" at characters
     ''' 15 to 19, and logging runs only when it is True.
     ''' </summary>
     Private Sub ReadComToFile()
         'Check if right protocol is being sent by the CAN sniffer
-        Dim dataCorruption As Boolean = False
+        Dim formatOK As Boolean = False
         Dim OutFormatOK As Byte = 0
         Dim RepeatCheck As Integer = 1
         Dim index1 As UShort
@@ -86,7 +86,7 @@ Public Class frmComRecorder
                 End If
             Next
             If (OutFormatOK = 5) Then
-                dataCorruption = True
+                formatOK = True
             End If
             RepeatCheck += 1
         Loop While (RepeatCheck < 4)
@@ -101,7 +101,7 @@ Public Class frmComRecorder
         Dim watch As New Stopwatch
 
 
-        If dataCorruption Then
+        If formatOK Then
 
             'Get logfile name        
             logFileName = Now.Year & Format(Now.Month, "00") & Format(Now.Day, "00") & "_" & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & ".CSV"

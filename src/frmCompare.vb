@@ -52,9 +52,9 @@ Public Class frmCompare
             Dim myID As String
             Dim myBus As Byte
             Dim temp As String
-            Dim temp2 As String
+            Dim myD0 As String
             Dim element As Integer
-            Dim STOP02 As String
+            Dim myD1 As String
             Dim foundFlag As Boolean
 
             MyFileReader.TextFieldType = FileIO.FieldType.Delimited
@@ -84,9 +84,9 @@ Public Class frmCompare
                             myBus = temp
                             If Not special_FL2 Then Exit For
                         End If
-                        If element = 5 Then temp2 = temp
+                        If element = 5 Then myD0 = temp
                         If element = 6 Then
-                            STOP02 = temp
+                            myD1 = temp
                             Exit For
                         End If
                         element = element + 1
@@ -95,10 +95,10 @@ Public Class frmCompare
                     If special_FL2 Then
                         If myID = "400" Or myID = "401" Or myID = "405" _
                             Or myID = "407" Then
-                            myID = myID & "_" & temp2
+                            myID = myID & "_" & myD0
                         End If
                         If myID = "4EC" Then
-                            myID = myID & "_" & STOP02
+                            myID = myID & "_" & myD1
                         End If
                     End If
 
@@ -403,7 +403,7 @@ Public Class frmCompare
             rtxtCompareFilename1.AppendText("|")
             rtxtCompareFilename1.AppendText(myAnalysisResults1(Position1).Bus.ToString)
             rtxtCompareFilename1.AppendText("|")
-            rtxtCompareFilename1.AppendText(PharseValue(myAnalysisResults1(Position1).ID, True, Position1, Position2))
+            rtxtCompareFilename1.AppendText(PadValue(myAnalysisResults1(Position1).ID, True, Position1, Position2))
             rtxtCompareFilename1.AppendText("|")
         End If
 
@@ -411,7 +411,7 @@ Public Class frmCompare
             rtxtCompareFilename2.AppendText("|")
             rtxtCompareFilename2.AppendText(myAnalysisResults2(Position2).Bus.ToString)
             rtxtCompareFilename2.AppendText("|")
-            rtxtCompareFilename2.AppendText(PharseValue(myAnalysisResults2(Position2).ID, True, Position1, Position2))
+            rtxtCompareFilename2.AppendText(PadValue(myAnalysisResults2(Position2).ID, True, Position1, Position2))
             rtxtCompareFilename2.AppendText("|")
         End If
 
@@ -471,11 +471,11 @@ Public Class frmCompare
             DataCompareEqual = True
         End If
         If Not missingID = 1 Then
-            rtxtCompareFilename1.AppendText(PharseValue(myAnalysisResults1_Data, True, Position1, Position2))
+            rtxtCompareFilename1.AppendText(PadValue(myAnalysisResults1_Data, True, Position1, Position2))
             rtxtCompareFilename1.AppendText("|")
         End If
         If Not missingID = 2 Then
-            rtxtCompareFilename2.AppendText(PharseValue(myAnalysisResults2_Data, True, Position1, Position2))
+            rtxtCompareFilename2.AppendText(PadValue(myAnalysisResults2_Data, True, Position1, Position2))
             rtxtCompareFilename2.AppendText("|")
         End If
         If Not DataCompareEqual Or Not missingID = 0 Then
@@ -515,21 +515,21 @@ Public Class frmCompare
             temp = temp & "|"
             temp = temp & array(position).DLC.ToString
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D0, False, 0, 0)
+            temp = temp + PadValue(array(position).D0, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D1, False, 0, 0)
+            temp = temp + PadValue(array(position).D1, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D2, False, 0, 0)
+            temp = temp + PadValue(array(position).D2, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D3, False, 0, 0)
+            temp = temp + PadValue(array(position).D3, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D4, False, 0, 0)
+            temp = temp + PadValue(array(position).D4, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D5, False, 0, 0)
+            temp = temp + PadValue(array(position).D5, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D6, False, 0, 0)
+            temp = temp + PadValue(array(position).D6, False, 0, 0)
             temp = temp & "|"
-            temp = temp + PharseValue(array(position).D7, False, 0, 0)
+            temp = temp + PadValue(array(position).D7, False, 0, 0)
             temp = temp & "|"
             temp = temp & vbCrLf
         Next
@@ -543,7 +543,7 @@ Public Class frmCompare
     ''' Four-character values, including the unused-byte markers "1000" and "1001", show as XXXX.
     ''' With FL2 special, a 3-character ID is padded to 6 to match composite keys such as "400_1A".
     ''' </summary>
-    Private Function PharseValue(ByVal value As String, updateSame As Boolean, position1 As Integer, position2 As Integer)
+    Private Function PadValue(ByVal value As String, updateSame As Boolean, position1 As Integer, position2 As Integer)
 
         If value = "+" Or value = "*" Then
             value = "   " & value & "    "
@@ -558,7 +558,7 @@ Public Class frmCompare
         If value.Length = 3 And cbxFL2Special.Checked Then value = value & "   "
         If value.Length = 4 Then value = "  XXXX  "
         If value.Length = 5 Then value = " " & value & "  "
-        PharseValue = value
+        PadValue = value
 
     End Function
 

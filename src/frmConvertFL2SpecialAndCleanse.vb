@@ -121,12 +121,11 @@ GetNext:
                     currentRow = ""
                     Dim RTR As String = ""
                     If myCAN_Data(myCAN_Counter).can_RTR = 0 Then RTR = "false" Else RTR = "true"
-                    Dim boolWrite As Boolean = False
+                    Dim boolDrop As Boolean = False
                     Select Case (myCAN_Data(myCAN_Counter).can_ID)
-                        ' boolWrite = True means the record is dropped, not written. IDs with no
-                        ' matching case pass through unchanged.
+                        ' IDs with no matching case pass through unchanged.
                         Case "400", "401" ' Don't do anything just song/music options and voice command states.
-                            boolWrite = True
+                            boolDrop = True
                         Case "405" ' These are the driver seat elec adjust, mirrors, electric windows and dash illumination.
                             If myCAN_Data(myCAN_Counter).can_D0 = 1 Or myCAN_Data(myCAN_Counter).can_D0 = 2 Then
                                 ' Example: ID "405", D0 = 2, IDE 0 gives "0" & "405" & "02" & "0"
@@ -134,10 +133,10 @@ GetNext:
                                 ' 405 are dropped.
                                 myCAN_Data(myCAN_Counter).can_ID = "0" & myCAN_Data(myCAN_Counter).can_ID & Hex(myCAN_Data(myCAN_Counter).can_D0).PadLeft(2, "0") & "0" & myCAN_Data(myCAN_Counter).can_IDE
                             Else
-                                boolWrite = True
+                                boolDrop = True
                             End If
                         Case "407" ' These are occupants seat belt warning state.
-                            boolWrite = True
+                            boolDrop = True
                         Case "496" ' These are the keys in the ignition.
                             ' IDs 496, 4C0, 501 and 511 are always renamed, e.g. "496" with IDE 0
                             ' becomes "0496FFF0".
@@ -145,14 +144,14 @@ GetNext:
                         Case "4C0" 'i think these are door locks.
                             myCAN_Data(myCAN_Counter).can_ID = "0" & myCAN_Data(myCAN_Counter).can_ID & "FFF" & myCAN_Data(myCAN_Counter).can_IDE
                         Case "4EC" ' Ignition timings.
-                            boolWrite = True
+                            boolDrop = True
                         Case "501" ' Driver car status.
                             myCAN_Data(myCAN_Counter).can_ID = "0" & myCAN_Data(myCAN_Counter).can_ID & "FFF" & myCAN_Data(myCAN_Counter).can_IDE
                         Case "511" ' Engine is running and the pump is going.
                             myCAN_Data(myCAN_Counter).can_ID = "0" & myCAN_Data(myCAN_Counter).can_ID & "FFF" & myCAN_Data(myCAN_Counter).can_IDE
 
                     End Select
-                    If boolWrite = False Then
+                    If boolDrop = False Then
                         currentRow &= myCAN_Data(myCAN_Counter).can_us & ","
                         ' The padding only affects short standard IDs. Renamed IDs are already
                         ' eight characters long.
