@@ -1,4 +1,4 @@
-''' <summary>Job 7: Functions &gt; Compare Data, and the summary rules it rests on.</summary>
+''' <summary>Functions &gt; Compare Data, and the summary rules it rests on.</summary>
 Public Class CompareTests
 
     <Fact>

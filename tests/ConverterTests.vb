@@ -1,4 +1,4 @@
-''' <summary>Jobs 8 to 13: Point in Time and the five converters, each on a small log of its own.</summary>
+''' <summary>Point in Time and the five converters, each on a small log of its own.</summary>
 Public Class ConverterTests
 
     ''' <summary>The rows of a written log after its header line, which must be the sniffer's.</summary>
@@ -189,7 +189,7 @@ Public Class ConverterTests
         Assert.Equal({"1,0B8,false,1,8,00,00,00,00,0C,80,09,00", "2,250,false,2,8,00,00,00,FF,00,00,00,00"}, Rows(Beside(log, " New Bus Numbers.TXT")))
     End Sub
 
-    ''' <summary>Jobs 7 to 11 and 13: a cancelled "..." pick leaves no file, so the button that reads it is disabled.</summary>
+    ''' <summary>Compare, Point in Time and four converters: a cancelled "..." pick leaves no file, so the button that reads it is disabled.</summary>
     <Theory>
     <InlineData("frmSeparateBuses", "btnSelectInputFile_Click", "btnSeparate")>
     <InlineData("frmRemoveID", "btnSelectInputFile_Click", "btnConvert")>

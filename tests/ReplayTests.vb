@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 to 3: the main window opens a log and replays it into its dashboard.</summary>
+''' <summary>The main window opens a log and replays it into its dashboard.</summary>
 Public Class ReplayTests
 
     <Theory>

@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' Jobs 4 to 6: COM Recorder and Serial Output, talking to the CAN sniffer stand-in
+''' COM Recorder and Serial Output, talking to the CAN sniffer stand-in
 ''' (stubs/sniffer.sh) on /dev/ttyUSB0, with the recorder's save folder under the working folder.
 ''' </summary>
 Public Class SerialTests
