@@ -39,6 +39,7 @@ Public Class frmCompare
             array(i).D5 = "1000"
             array(i).D6 = "1000"
             array(i).D7 = "1000"
+            array(i).Same = False
         Next
 
         'analyse file line by line
@@ -615,12 +616,13 @@ Public Class frmCompare
     '*****************************************************************
     Private Sub checkCompareAvailable()
         ' "Select File" is the label's starting text, and OpenFile's "ERROR" has already been
-        ' mapped to "". Without both files the button is disabled.
+        ' mapped to "". Without both files Compare and Cleanse are disabled.
         If (Not compareFilename1 = "") And (Not compareFilename1 = "Select File") And
            (Not compareFilename2 = "") And (Not compareFilename2 = "Select File") Then
             btnCompare.Enabled = True
         Else
             btnCompare.Enabled = False
+            btnCleanse.Enabled = False
         End If
     End Sub
     '*****************************************************************

@@ -42,6 +42,47 @@ Public Class CompareTests
         Assert.Equal({"Time Stamp", "1500", "1700", "2500", "4000"}, cleansed.Select(Function(l) l.Split(","c)(0)))
     End Sub
 
+    ''' <summary>5A5 is an id that only file 2 holds, and it sorts after file 1's last.</summary>
+    Private Shared Function TwoLogsWithAnIdOnlyFile2Holds() As String()
+        Return {NewLog("A.csv",
+            "100,0B8,false,1,8,00,00,00,00,0C,80,09,00",
+            "110,1D0,false,2,8,11,22,33,44,55,66,77,88",
+            "120,3E9,false,2,8,01,02,03,04,05,06,07,08",
+            "130,405,false,2,8,1A,00,10,20,30,40,50,60",
+            "150,490,false,2,8,00,00,C2,10,00,27,10,00"),
+            NewLog("B.csv",
+            "100,0B8,false,1,8,00,00,00,00,0C,80,09,00",
+            "110,1D0,false,2,8,11,22,33,44,55,66,77,88",
+            "120,405,false,2,8,1A,00,10,20,30,40,50,60",
+            "140,490,false,2,8,00,00,C2,10,00,27,10,05",
+            "150,2F0,false,2,8,01,01,01,01,01,01,01,01",
+            "160,5A5,false,2,8,AA,BB,CC,DD,EE,FF,11,22")}
+    End Function
+
+    <Fact>
+    Public Sub ASecondCompareCleanseKeepsFile2RowsOfAnIdOnlyItHolds()
+        Dim logs = TwoLogsWithAnIdOnlyFile2Holds()
+        OnUi(Sub()
+                 Dim compare = CompareFromMenu(logs(0), logs(1))
+                 compare.cbxFL2Special.Checked = False
+                 Raise(compare, "btnCompare_Click")
+                 Raise(compare, "btnCleanse_Click")
+             End Sub)
+        Dim cleansed = File.ReadAllLines(logs(1).Substring(0, logs(1).Length - 3) & "_Cleansed.CSV")
+        Assert.Equal({"Time Stamp", "140", "150", "160"}, cleansed.Select(Function(l) l.Split(","c)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ACancelledPickAfterCompareDisablesCleanse()
+        Dim logs = TwoLogsWithAnIdOnlyFile2Holds()
+        OnUi(Sub()
+                 Dim compare = CompareFromMenu(logs(0), logs(1))
+                 Assert.True(compare.btnCleanse.Enabled)
+                 RaiseAndAnswerOpenFile(compare, "btnCompareFilename2_Click", Nothing)
+                 Assert.False(compare.btnCleanse.Enabled)
+             End Sub)
+    End Sub
+
     ''' <summary>Opens Compare Data from the main window's menu as a new form, picks both logs in
     ''' its file dialogs and presses Compare (FL2 Special is ticked as the form opens).</summary>
     Private Shared Function CompareFromMenu(file1 As String, file2 As String) As frmCompare
